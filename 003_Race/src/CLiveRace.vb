@@ -201,8 +201,13 @@ Public Class CLiveRace
     End If
   End Function
   Public Function GetSID() As String
-    Using wi As Security.Principal.WindowsIdentity = Security.Principal.WindowsIdentity.GetCurrent
-      Return wi.User.AccountDomainSid.Value
+    Using wi As System.Security.Principal.WindowsIdentity = System.Security.Principal.WindowsIdentity.GetCurrent
+      Try
+        Return wi.User.AccountDomainSid.Value
+      Catch ex As NotImplementedException
+        ' Mono has no SIDs: the machine name stands for the account domain.
+        Return Environment.MachineName
+      End Try
     End Using
   End Function
 End Class

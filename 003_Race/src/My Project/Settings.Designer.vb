@@ -1,0 +1,47 @@
+Option Strict On
+Option Explicit On
+
+Namespace My
+
+    Partial Friend NotInheritable Class MySettings
+        Inherits Global.System.Configuration.ApplicationSettingsBase
+
+        Private Shared defaultInstance As MySettings = CType(Global.System.Configuration.ApplicationSettingsBase.Synchronized(New MySettings()), MySettings)
+
+        Public Shared ReadOnly Property [Default]() As MySettings
+            Get
+                Return defaultInstance
+            End Get
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("Race.db")> _
+        Public Property dbFileName() As String
+            Get
+                Return CType(Me("dbFileName"), String)
+            End Get
+            Set(value As String)
+                Me("dbFileName") = value
+            End Set
+        End Property
+
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public Property decoderType() As Integer
+            Get
+                Return CType(Me("decoderType"), Integer)
+            End Get
+            Set(value As Integer)
+                Me("decoderType") = value
+            End Set
+        End Property
+    End Class
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        Friend ReadOnly Property Settings() As Global.Race.My.MySettings
+            Get
+                Return Global.Race.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace

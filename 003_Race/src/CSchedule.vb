@@ -350,6 +350,10 @@ Public Class CSchedule
 End Class
 
 Public Class CScheduleRow
+  Public Enum CRowType As Integer
+    WORK = CSchedule.RowTypeHeat
+    FREE = CSchedule.RowTypeFree
+  End Enum
   Public RowType As Integer
   Public RoundCd As Integer
   Public RoundNum As Integer

@@ -1,0 +1,5 @@
+Public Class DialogEventList
+    Inherits System.Windows.Forms.Form
+    Public SelectedID As Integer
+    Public CopyFlg As Boolean
+End Class

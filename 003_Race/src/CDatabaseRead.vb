@@ -96,12 +96,12 @@ Partial Public Class CDatabaseRead
         Dim vOrder As String = ResultOrder(pSortKind)
         If pRoundCd = CDecoder_Base.RoundCdType.rcFinal Then vOrder = "heat, " & vOrder
         Return ResultQuery("SELECT '' AS Pos, s.heat AS heat, IFNULL(e.driver_name, '') AS Name, s.tp_no AS TpNo, " &
-                              "IFNULL(e.driver_team, '') AS Team, " & AdjLaps & " AS Laps, " & String.Format(TimeText, AdjTime) & " AS ""Race Time"", " &
-                              "s.best_lap / 1000.0 AS ""Best Lap"", s.cont3_best_lap / 1000.0 AS Cont3, s.cont2_best_lap / 1000.0 AS GLap, " &
-                              "'' AS DiffB, '' AS DiffC, '' AS DiffG, " & AdjTime & " AS RaceMs " &
-                              "FROM sessions s LEFT JOIN entries e ON e.event_id = s.event_id AND e.class_id = s.class_id AND e.tp_no = s.tp_no " &
-                              "WHERE " & SessionsOfRound & " AND s.round_num = @p3 ORDER BY " & vOrder & ", s.id",
-                              pEventId, pClassId, pRoundCd, pRoundNum)
+                           "IFNULL(e.driver_team, '') AS Team, " & AdjLaps & " AS Laps, " & String.Format(TimeText, AdjTime) & " AS ""Race Time"", " &
+                           "s.best_lap / 1000.0 AS ""Best Lap"", s.cont3_best_lap / 1000.0 AS Cont3, s.cont2_best_lap / 1000.0 AS GLap, " &
+                           "'' AS DiffB, '' AS DiffC, '' AS DiffG, " & AdjTime & " AS RaceMs " &
+                           "FROM sessions s LEFT JOIN entries e ON e.event_id = s.event_id AND e.class_id = s.class_id AND e.tp_no = s.tp_no " &
+                           "WHERE " & SessionsOfRound & " AND s.round_num = @p3 ORDER BY " & vOrder & ", s.id",
+                           pEventId, pClassId, pRoundCd, pRoundNum)
     End Function
 
     ''' <summary>
@@ -110,21 +110,21 @@ Partial Public Class CDatabaseRead
     ''' </summary>
     Public Function SelectResultTotal(pEventId As Integer, pClassId As Integer, pRoundCd As Integer, pSortKind As Integer) As DataTable
         Dim vBest As String = "(SELECT {0} FROM sessions s WHERE " & SessionsOfRound & " AND s.tp_no = d.tp_no {1} ORDER BY {2}, s.round_num LIMIT 1)"
-        Dim vRun As String = " ORDER BY " & AdjLaps & " DESC, " & AdjTime
+        Dim vRunOrder As String = AdjLaps & " DESC, " & AdjTime
         Return ResultQuery("SELECT '' AS Pos, IFNULL(e.driver_name, '') AS Name, d.tp_no AS TpNo, IFNULL(e.driver_team, '') AS Team, " &
-                              String.Format(vBest, AdjLaps, "", AdjLaps & " DESC, " & AdjTime) & " AS Laps, " &
-                              String.Format(vBest, String.Format(TimeText, AdjTime), "", AdjLaps & " DESC, " & AdjTime) & " AS ""Race Time"", " &
-                              String.Format(vBest, AdjTime, "", AdjLaps & " DESC, " & AdjTime) & " AS RaceMs, " &
-                              String.Format(vBest, "s.round_num", "", AdjLaps & " DESC, " & AdjTime) & " AS RT, " &
-                              "d.b / 1000.0 AS ""Best Lap"", " & String.Format(vBest, "s.round_num", "AND s.best_lap IS NOT NULL", "s.best_lap") & " AS RB, " &
-                              "d.c / 1000.0 AS Cont3, " & String.Format(vBest, "s.round_num", "AND s.cont3_best_lap IS NOT NULL", "s.cont3_best_lap") & " AS RC, " &
-                              "d.g / 1000.0 AS GLap, " & String.Format(vBest, "s.round_num", "AND s.cont2_best_lap IS NOT NULL", "s.cont2_best_lap") & " AS RG, " &
-                              "'' AS DiffB, '' AS DiffC, '' AS DiffG " &
-                              "FROM (SELECT s.tp_no, MIN(s.best_lap) AS b, MIN(s.cont3_best_lap) AS c, MIN(s.cont2_best_lap) AS g " &
-                              "FROM sessions s WHERE " & SessionsOfRound & " GROUP BY s.tp_no) d " &
-                              "LEFT JOIN entries e ON e.event_id = @p0 AND e.class_id = @p1 AND e.tp_no = d.tp_no " &
-                              "ORDER BY " & ResultOrder(pSortKind) & ", d.tp_no",
-                              pEventId, pClassId, pRoundCd)
+                           String.Format(vBest, AdjLaps, "", vRunOrder) & " AS Laps, " &
+                           String.Format(vBest, String.Format(TimeText, AdjTime), "", vRunOrder) & " AS ""Race Time"", " &
+                           String.Format(vBest, AdjTime, "", vRunOrder) & " AS RaceMs, " &
+                           String.Format(vBest, "s.round_num", "", vRunOrder) & " AS RT, " &
+                           "d.b / 1000.0 AS ""Best Lap"", " & String.Format(vBest, "s.round_num", "AND s.best_lap IS NOT NULL", "s.best_lap") & " AS RB, " &
+                           "d.c / 1000.0 AS Cont3, " & String.Format(vBest, "s.round_num", "AND s.cont3_best_lap IS NOT NULL", "s.cont3_best_lap") & " AS RC, " &
+                           "d.g / 1000.0 AS GLap, " & String.Format(vBest, "s.round_num", "AND s.cont2_best_lap IS NOT NULL", "s.cont2_best_lap") & " AS RG, " &
+                           "'' AS DiffB, '' AS DiffC, '' AS DiffG " &
+                           "FROM (SELECT s.tp_no, MIN(s.best_lap) AS b, MIN(s.cont3_best_lap) AS c, MIN(s.cont2_best_lap) AS g " &
+                           "FROM sessions s WHERE " & SessionsOfRound & " GROUP BY s.tp_no) d " &
+                           "LEFT JOIN entries e ON e.event_id = @p0 AND e.class_id = @p1 AND e.tp_no = d.tp_no " &
+                           "ORDER BY " & ResultOrder(pSortKind) & ", d.tp_no",
+                           pEventId, pClassId, pRoundCd)
     End Function
 
     ''' <summary>
@@ -146,14 +146,14 @@ Partial Public Class CDatabaseRead
             End If
         Next
         Dim vBestTime As String = String.Format("printf('%02d:%02d:%06.3f', {0} / 3600000, {0} % 3600000 / 60000, {0} % 60000 / 1000.0)",
-                                                "MAX(CASE WHEN p.idx = 1 THEN p.best_race_time END)")
+                                             "MAX(CASE WHEN p.idx = 1 THEN p.best_race_time END)")
         Return ResultQuery("SELECT e.id AS id, 0 AS Pos, e.driver_name AS Name, e.tp_no AS TpNo, e.driver_team AS Team, " & vCols.ToString &
-                              "MAX(CASE WHEN p.idx = 1 THEN p.best_laps END) AS Laps, " & vBestTime & " AS BestTime, " &
-                              "MAX(CASE WHEN p.idx = 1 THEN p.best_round END) AS Rnd " &
-                              "FROM result_point p JOIN entries e ON e.event_id = p.event_id AND e.class_id = p.class_id AND e.tp_no = p.tp_no " &
-                              "WHERE p.event_id = @p0 AND p.class_id = @p1 AND p.round_cd = @p2 " &
-                              "GROUP BY e.id ORDER BY " & vOrder.ToString & ", e.id",
-                              pEventId, pClassId, pRoundCd, pERoundCount)
+                           "MAX(CASE WHEN p.idx = 1 THEN p.best_laps END) AS Laps, " & vBestTime & " AS BestTime, " &
+                           "MAX(CASE WHEN p.idx = 1 THEN p.best_round END) AS Rnd " &
+                           "FROM result_point p JOIN entries e ON e.event_id = p.event_id AND e.class_id = p.class_id AND e.tp_no = p.tp_no " &
+                           "WHERE p.event_id = @p0 AND p.class_id = @p1 AND p.round_cd = @p2 " &
+                           "GROUP BY e.id ORDER BY " & vOrder.ToString & ", e.id",
+                           pEventId, pClassId, pRoundCd, pERoundCount)
     End Function
 
     Public Function SelectScheduleConf(pEventId As Integer) As DataTable

@@ -7,6 +7,7 @@ Imports System.IO
 ''' service, tagging every request with the running user's account domain SID.
 ''' </summary>
 Public Class CLiveRace
+  Public Shared ServerName As String = "https://live.sytenix.example"
   Private csvBaseDir As String
   Private sid As String
   Public Sub New()
@@ -88,7 +89,7 @@ Public Class CLiveRace
     If IsConnected = False Then
       Return False
     End If
-    Dim uri As String = "https://live.sytenix.example/live/reciveResult.php"
+    Dim uri As String = ServerName & "/live/reciveResult.php"
     Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
     Dim keyString As String = "YOUR_API_KEY"
     Dim sendData As String = "key=" & keyString & "&sid=" & pSid & "&eventCD=" & pEventCD & "&classCD=" & pClassCD & "&heatName=" & pHeatName & "&resultBody=" & pResultBody
@@ -141,7 +142,7 @@ Public Class CLiveRace
     If IsConnected = False Then
       Return False
     End If
-    Dim uri As String = "https://live.sytenix.example/live/deleteResult.php"
+    Dim uri As String = ServerName & "/live/deleteResult.php"
     Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
     Dim keyString As String = "YOUR_API_KEY"
     Dim sendData As String = "key=" & keyString & "&sid=" & sid & "&eventCD=" & pEventCD
@@ -175,7 +176,7 @@ Public Class CLiveRace
     If IsConnected = False Then
       Return False
     End If
-    Dim uri As String = "https://live.sytenix.example/live/clearResult.php"
+    Dim uri As String = ServerName & "/live/clearResult.php"
     Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
     Dim keyString As String = "YOUR_API_KEY"
     Dim sendData As String = "key=" & keyString & "&sid=" & sid & "&eventCD=" & pEventCD

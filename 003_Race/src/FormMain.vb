@@ -20,6 +20,8 @@ Public Class FormMain
         mEvent = New CEvent
         mResult = New CResult
         mGrouping = New CGrouping
+        CLiveRace.ServerName = My.Settings.liveServerName
+        CNetEntry.ServerName = My.Settings.entryServerName
     End Sub
 
     Private Sub ButtonEvent_Click(sender As Object, e As EventArgs) Handles ButtonEvent.Click

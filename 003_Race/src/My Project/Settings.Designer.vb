@@ -33,6 +33,20 @@ Namespace My
                 Me("decoderType") = value
             End Set
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("https://live.sytenix.example")> _
+        Public ReadOnly Property liveServerName() As String
+            Get
+                Return CType(Me("liveServerName"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("https://entry.sytenix.example")> _
+        Public ReadOnly Property entryServerName() As String
+            Get
+                Return CType(Me("entryServerName"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _

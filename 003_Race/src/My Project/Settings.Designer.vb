@@ -14,24 +14,32 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("Race.db")> _
-        Public Property dbFileName() As String
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("Race.db")> _
+        Public ReadOnly Property dbFileName() As String
             Get
                 Return CType(Me("dbFileName"), String)
             End Get
-            Set(value As String)
-                Me("dbFileName") = value
-            End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("0")> _
-        Public Property decoderType() As Integer
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("0")> _
+        Public ReadOnly Property decoderType() As Integer
             Get
                 Return CType(Me("decoderType"), Integer)
             End Get
-            Set(value As Integer)
-                Me("decoderType") = value
-            End Set
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("https://live.sytenix.example")> _
+        Public ReadOnly Property liveServerName() As String
+            Get
+                Return CType(Me("liveServerName"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("https://entry.sytenix.example")> _
+        Public ReadOnly Property entryServerName() As String
+            Get
+                Return CType(Me("entryServerName"), String)
+            End Get
         End Property
     End Class
 

@@ -14,7 +14,7 @@ Namespace My
             End Get
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("700")> _
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("900")> _
         Public Property FormHight() As Integer
             Get
                 Return CType(Me("FormHight"), Integer)
@@ -24,7 +24,7 @@ Namespace My
             End Set
         End Property
 
-        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("800")> _
+        <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("1200")> _
         Public Property FormWidth() As Integer
             Get
                 Return CType(Me("FormWidth"), Integer)

@@ -1,6 +1,3 @@
-Imports System.Data.SQLite
-Imports Race
-
 ''' <summary>
 ''' Events, classes, entries and race results written by hand, as the event and driver screens and
 ''' the race-running part would write them.
@@ -44,7 +41,7 @@ Friend Module EntriesTestData
     End Sub
 
     Public Sub Exec(pSql As String, ParamArray pValues() As Object)
-        Using vConn As New SQLiteConnection("Data Source=Race.db"), vCmd As New SQLiteCommand(pSql, vConn)
+        Using vConn As New Data.SQLite.SQLiteConnection("Data Source=Race.db"), vCmd As New Data.SQLite.SQLiteCommand(pSql, vConn)
             vConn.Open()
             For i As Integer = 0 To pValues.Length - 1
                 vCmd.Parameters.AddWithValue("@p" & i, pValues(i))
@@ -55,7 +52,7 @@ Friend Module EntriesTestData
 
     ''' <summary>One column of a query's rows, as text.</summary>
     Public Function Values(pSql As String, ParamArray pValues() As Object) As String()
-        Using vConn As New SQLiteConnection("Data Source=Race.db"), vCmd As New SQLiteCommand(pSql, vConn)
+        Using vConn As New Data.SQLite.SQLiteConnection("Data Source=Race.db"), vCmd As New Data.SQLite.SQLiteCommand(pSql, vConn)
             vConn.Open()
             For i As Integer = 0 To pValues.Length - 1
                 vCmd.Parameters.AddWithValue("@p" & i, pValues(i))

@@ -1,6 +1,3 @@
-Imports System.Reflection
-Imports Race
-
 Public Class RunOrderTests
     Private Sub SetHeats(pRound As String, pClassId As Integer, ParamArray pHeats() As String)
         For n As Integer = 1 To pHeats.Length
@@ -63,8 +60,8 @@ Public Class RunOrderTests
         Exec("UPDATE entries SET final_car_no = 2 WHERE driver_name IN ('D2', 'D4')")
         Exec("UPDATE entries SET final_heat = NULL, final_car_no = NULL WHERE driver_name = 'D5'")
         Dim vForm As New FormHeatEdit With {.EventID = 1, .ClassID = 1, .RoundType = CDecoder_Base.RoundCdType.rcFinal}
-        GetType(FormHeatEdit).GetMethod("SetDriver", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vForm, Nothing)
-        Dim vCards = CType(GetType(FormHeatEdit).GetField("DriverList", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(vForm), List(Of UserControlDriver))
+        GetType(FormHeatEdit).GetMethod("SetDriver", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vForm, Nothing)
+        Dim vCards = CType(GetType(FormHeatEdit).GetField("DriverList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(vForm), List(Of UserControlDriver))
         Dim vCard As Func(Of String, UserControlDriver) = Function(pName) vCards.Find(Function(c) c.DriverName = pName)
         Assert.Equal({2, 2}, {vCard("D4").Heat, vCard("D4").CarNo})
         Assert.Equal(99, vCard("D5").Heat)
@@ -75,7 +72,7 @@ Public Class RunOrderTests
         vCard("D4").CarNo = 1
         vCard("D4").MovedFlg = True
         vForm.CleanUP()
-        GetType(FormHeatEdit).GetMethod("ButtonOK_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vForm, {Nothing, EventArgs.Empty})
+        GetType(FormHeatEdit).GetMethod("ButtonOK_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(vForm, {Nothing, EventArgs.Empty})
         vForm.Dispose()
 
         vEvent.UpdateFinalDriverList(1, 1)

@@ -1,7 +1,7 @@
 ''' <summary>The queries of grouping, heats and running order (CEvent's entry members).</summary>
 Friend Module EntriesSql
     ''' <summary>The prefix of a round's columns: cp_..., qf_... or final_....</summary>
-    Public Function RoundPrefix(pRound As Integer) As String
+    Public Function RoundColumnPrefix(pRound As Integer) As String
         Select Case pRound
             Case CDecoder_Base.RoundCdType.rcCP
                 Return "cp"
@@ -17,14 +17,14 @@ Friend Module EntriesSql
     ''' Heat order by name length, then name: "Heat 2" before "Heat 10", "Main A" before "Main B",
     ''' and the ungrouped "Heat 99" after the mains.
     ''' </summary>
-    Public Function HeatOrder(pColumn As String, Optional pDescending As Boolean = False) As String
+    Public Function HeatOrderSql(pColumn As String, Optional pDescending As Boolean = False) As String
         Dim vDir As String = If(pDescending, " DESC", "")
         Return "LENGTH(" & pColumn & ")" & vDir & ", " & pColumn & vDir
     End Function
 End Module
 
 Partial Public Class CDatabaseRead
-    Private Sub Fill(pTable As DataTable, pSql As String, ParamArray pParams() As Object)
+    Private Sub FillByQuery(pTable As DataTable, pSql As String, ParamArray pParams() As Object)
         pTable.Clear()
         Using vCmd = NewCommand(pSql, pParams), vReader = vCmd.ExecuteReader()
             pTable.Load(vReader)
@@ -36,39 +36,39 @@ Partial Public Class CDatabaseRead
     End Function
 
     Public Sub FillEntriesByOrderColumn(pTable As DataTable, pEventId As Integer, pClassId As Integer, pRound As Integer)
-        Dim p As String = RoundPrefix(pRound)
-        Fill(pTable, "SELECT * FROM entries WHERE event_id = @p0 AND class_id = @p1 ORDER BY " & p & "_order IS NULL, " & p & "_order, id", pEventId, pClassId)
+        Dim p As String = RoundColumnPrefix(pRound)
+        FillByQuery(pTable, "SELECT * FROM entries WHERE event_id = @p0 AND class_id = @p1 ORDER BY " & p & "_order IS NULL, " & p & "_order, id", pEventId, pClassId)
     End Sub
 
     Public Sub FillEntriesByNameOrder(pTable As DataTable, pEventId As Integer, pClassId As Integer)
-        Fill(pTable, "SELECT id, tp_no, driver_name, driver_memo, driver_team FROM entries WHERE event_id = @p0 AND class_id = @p1 ORDER BY driver_name, id",
+        FillByQuery(pTable, "SELECT id, tp_no, driver_name, driver_memo, driver_team FROM entries WHERE event_id = @p0 AND class_id = @p1 ORDER BY driver_name, id",
              pEventId, pClassId)
     End Sub
 
     Public Sub FillHeatNames(pTable As DataTable, pEventId As Integer, pClassId As Integer, pRound As Integer, pDescending As Boolean)
-        Dim vCol As String = RoundPrefix(pRound) & "_heat"
-        Fill(pTable, "SELECT DISTINCT " & vCol & " FROM entries WHERE event_id = @p0 AND class_id = @p1 AND " & vCol & " <> '' ORDER BY " & HeatOrder(vCol, pDescending),
+        Dim vCol As String = RoundColumnPrefix(pRound) & "_heat"
+        FillByQuery(pTable, "SELECT DISTINCT " & vCol & " FROM entries WHERE event_id = @p0 AND class_id = @p1 AND " & vCol & " <> '' ORDER BY " & HeatOrderSql(vCol, pDescending),
              pEventId, pClassId)
     End Sub
 
     Public Sub FillEntriesByHeat(pTable As DataTable, pEventId As Integer, pClassId As Integer, pRound As Integer, pHeat As String)
-        Dim p As String = RoundPrefix(pRound)
-        Fill(pTable, "SELECT id, tp_no, driver_name, driver_memo, driver_team, " & p & "_heat, " & p & "_car_no FROM entries " &
+        Dim p As String = RoundColumnPrefix(pRound)
+        FillByQuery(pTable, "SELECT id, tp_no, driver_name, driver_memo, driver_team, " & p & "_heat, " & p & "_car_no FROM entries " &
              "WHERE event_id = @p0 AND class_id = @p1 AND " & p & "_heat = @p2 ORDER BY " & p & "_car_no, id", pEventId, pClassId, pHeat)
     End Sub
 
     ''' <summary>The grid of a round tab: heat, car number and order, then the driver, in heat and car order.</summary>
     Public Sub FillRoundDriverList(pTable As DataTable, pEventId As Integer, pClassId As Integer, pRound As Integer)
-        Dim p As String = RoundPrefix(pRound)
-        Fill(pTable, "SELECT id, event_id, class_id, " & p & "_heat, " & p & "_car_no, " & p & "_order, tp_no, driver_name, driver_memo, driver_team FROM entries " &
-             "WHERE event_id = @p0 AND class_id = @p1 ORDER BY " & HeatOrder(p & "_heat") & ", " & p & "_car_no, id", pEventId, pClassId)
+        Dim p As String = RoundColumnPrefix(pRound)
+        FillByQuery(pTable, "SELECT id, event_id, class_id, " & p & "_heat, " & p & "_car_no, " & p & "_order, tp_no, driver_name, driver_memo, driver_team FROM entries " &
+             "WHERE event_id = @p0 AND class_id = @p1 ORDER BY " & HeatOrderSql(p & "_heat") & ", " & p & "_car_no, id", pEventId, pClassId)
     End Sub
 
     ''' <summary>Heat and car of a round for the heat editor; an entry with none is in "Heat 99", car 99.</summary>
     Public Function SelectEntryHeatEditList(pEventId As Integer, pClassId As Integer, pRound As Integer) As DataTable
-        Dim p As String = RoundPrefix(pRound)
+        Dim p As String = RoundColumnPrefix(pRound)
         Return Query("SELECT id, driver_name, tp_no, COALESCE(NULLIF(" & p & "_heat, ''), 'Heat 99') AS heat, COALESCE(" & p & "_car_no, 99) AS car_no FROM entries " &
-                     "WHERE event_id = @p0 AND class_id = @p1 ORDER BY " & HeatOrder(p & "_heat") & ", " & p & "_car_no, id", pEventId, pClassId)
+                     "WHERE event_id = @p0 AND class_id = @p1 ORDER BY " & HeatOrderSql(p & "_heat") & ", " & p & "_car_no, id", pEventId, pClassId)
     End Function
 
     ''' <summary>
@@ -92,7 +92,7 @@ Partial Public Class CDatabaseRead
             vResult = "(SELECT MIN(s." & vColumn(pKind) & ")" & vSessions & ") AS result"
             vOrder = "result IS NULL, result"
         End If
-        Dim p As String = RoundPrefix(pSrcRound)
+        Dim p As String = RoundColumnPrefix(pSrcRound)
         Return Query("SELECT e.id, " & vResult & " FROM entries e WHERE e.event_id = @p0 AND e.class_id = @p1 ORDER BY " & vOrder & ", e." & p & "_order, e.id",
                      pEventId, pClassId, pSrcRound)
     End Function
@@ -104,11 +104,11 @@ End Class
 
 Partial Public Class CDatabaseWrite
     Public Sub UpdateClassHeatCount(pEventId As Integer, pClassId As Integer, pRound As Integer, pCount As Integer)
-        Execute("UPDATE classes SET " & RoundPrefix(pRound) & "_heat_count = @p0 WHERE event_id = @p1 AND id = @p2", pCount, pEventId, pClassId)
+        Execute("UPDATE classes SET " & RoundColumnPrefix(pRound) & "_heat_count = @p0 WHERE event_id = @p1 AND id = @p2", pCount, pEventId, pClassId)
     End Sub
 
     Public Sub UpdateClassGridOrder(pEventId As Integer, pRound As Integer, pOrder As Integer)
-        Execute("UPDATE classes SET " & RoundPrefix(pRound) & "_grid_order = @p0 WHERE event_id = @p1", pOrder, pEventId)
+        Execute("UPDATE classes SET " & RoundColumnPrefix(pRound) & "_grid_order = @p0 WHERE event_id = @p1", pOrder, pEventId)
     End Sub
 
     Public Sub CopyClassHeatCountFromCP(pEventId As Integer, pClassId As Integer)
@@ -120,7 +120,7 @@ Partial Public Class CDatabaseWrite
     End Sub
 
     Public Sub UpdateEntryOrderBatch(pRound As Integer, pIds As List(Of Integer), pOrders As List(Of Integer))
-        Dim vSql As String = "UPDATE entries SET " & RoundPrefix(pRound) & "_order = @p0 WHERE id = @p1"
+        Dim vSql As String = "UPDATE entries SET " & RoundColumnPrefix(pRound) & "_order = @p0 WHERE id = @p1"
         Using vTx = mConn.BeginTransaction()
             For i As Integer = 0 To pIds.Count - 1
                 Execute(vSql, pOrders(i), pIds(i))
@@ -130,7 +130,7 @@ Partial Public Class CDatabaseWrite
     End Sub
 
     Public Sub UpdateEntryHeatBatch(pRound As Integer, pIds As List(Of Integer), pHeats As List(Of String), pCarNos As List(Of Integer))
-        Dim p As String = RoundPrefix(pRound)
+        Dim p As String = RoundColumnPrefix(pRound)
         Dim vSql As String = "UPDATE entries SET " & p & "_heat = @p0, " & p & "_car_no = @p1 WHERE id = @p2"
         Using vTx = mConn.BeginTransaction()
             For i As Integer = 0 To pIds.Count - 1

@@ -76,7 +76,7 @@ Friend Module DatabaseSchema
             "PRIMARY KEY (tp_no, driver_name, driver_memo, driver_team))",
         "CREATE TABLE IF NOT EXISTS sessions (id INTEGER PRIMARY KEY AUTOINCREMENT, event_id INTEGER NOT NULL, class_id INTEGER NOT NULL, round_cd INTEGER NOT NULL, " &
             "round_num INTEGER NOT NULL, heat TEXT NOT NULL DEFAULT '', tp_no TEXT NOT NULL, laps INTEGER NOT NULL DEFAULT 0, lap_adjust INTEGER NOT NULL DEFAULT 0, " &
-            "session_time REAL NOT NULL DEFAULT 0, time_adjust REAL NOT NULL DEFAULT 0, best_lap REAL, cont2_best_lap REAL, g_lap REAL, cont3_best_lap REAL)",
+            "session_time REAL NOT NULL DEFAULT 0, time_adjust REAL NOT NULL DEFAULT 0, best_lap REAL, cont2_best_lap REAL, cont3_best_lap REAL)",
         "CREATE TABLE IF NOT EXISTS result_point (event_id INTEGER NOT NULL, class_id INTEGER NOT NULL, round_cd INTEGER NOT NULL, tp_no TEXT NOT NULL, " &
             "idx INTEGER NOT NULL, point INTEGER, laps INTEGER, race_time INTEGER, valid_point INTEGER, total_point INTEGER, best_round INTEGER, " &
             "best_laps INTEGER, best_race_time INTEGER)",

@@ -88,7 +88,7 @@ Partial Public Class CDatabaseRead
             vResult = "(SELECT " & vLaps & vSessions & vBest & " AS result_laps, (SELECT " & vTime & vSessions & vBest & " AS result"
             vOrder = "result IS NULL, result_laps DESC, result"
         Else
-            Dim vColumn As String() = {"best_lap", "cont2_best_lap", "g_lap"}
+            Dim vColumn As String() = {"best_lap", "cont3_best_lap", "cont2_best_lap"}
             vResult = "(SELECT MIN(s." & vColumn(pKind) & ")" & vSessions & ") AS result"
             vOrder = "result IS NULL, result"
         End If

@@ -34,10 +34,10 @@ Friend Module EntriesTestData
     End Function
 
     ''' <summary>One run of driver n of class 1 in round pRound, run pRoundNum.</summary>
-    Public Sub AddSession(pRound As Integer, pRoundNum As Integer, pDriver As Integer, pBestLap As Double, Optional pCont2 As Double = 0, Optional pGLap As Double = 0,
+    Public Sub AddSession(pRound As Integer, pRoundNum As Integer, pDriver As Integer, pBestLap As Double, Optional pCont3 As Double = 0, Optional pGLap As Double = 0,
                           Optional pLaps As Integer = 0, Optional pLapAdjust As Integer = 0, Optional pTime As Double = 0, Optional pTimeAdjust As Double = 0)
-        Exec("INSERT INTO sessions (event_id, class_id, round_cd, round_num, tp_no, best_lap, cont2_best_lap, g_lap, laps, lap_adjust, session_time, time_adjust) " &
-             "VALUES (1, 1, @p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)", pRound, pRoundNum, TpNo(1, pDriver), pBestLap, pCont2, pGLap, pLaps, pLapAdjust, pTime, pTimeAdjust)
+        Exec("INSERT INTO sessions (event_id, class_id, round_cd, round_num, tp_no, best_lap, cont3_best_lap, cont2_best_lap, laps, lap_adjust, session_time, time_adjust) " &
+             "VALUES (1, 1, @p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9)", pRound, pRoundNum, TpNo(1, pDriver), pBestLap, pCont3, pGLap, pLaps, pLapAdjust, pTime, pTimeAdjust)
     End Sub
 
     Public Sub Exec(pSql As String, ParamArray pValues() As Object)

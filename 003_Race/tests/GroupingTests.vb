@@ -3,10 +3,6 @@
 ''' the race-running part would write them.
 ''' </summary>
 Friend Module EntriesTestData
-    ''' <summary>Set to Nothing once CEvent.GetClassesTable is merged in.</summary>
-    Friend Const WaitsForEvt As String = "waits for CEvent.GetClassesTable (evt) at the merge"
-    ''' <summary>Set to Nothing once CResult's queries (dataA) and GetClassesTable (evt) are merged in.</summary>
-    Friend Const WaitsForDataA As String = "waits for CResult's queries (dataA) and CEvent.GetClassesTable (evt) at the merge"
 
     ''' <summary>Event 1 with one class a count (IDs 1, 2, ...), each with that many drivers D1, D2, ...</summary>
     Public Function NewEvent(ParamArray pDrivers() As Integer) As CEvent
@@ -80,7 +76,7 @@ Public Class GroupingTests
         End Get
     End Property
 
-    <Fact(Skip:=WaitsForEvt)>
+    <Fact>
     Public Sub CPGroupingByEntryOrderSplitsTenDriversIntoHeatsOf3_3_4()
         Dim vEvent As CEvent = NewEvent(10, 5)
         Grouping.SetOrderType(0, CRaceClass.GridOrder.Input)
@@ -94,7 +90,7 @@ Public Class GroupingTests
         Assert.Equal({"3", "2"}, Values("SELECT cp_heat_count FROM classes ORDER BY id"))
     End Sub
 
-    <Fact(Skip:=WaitsForEvt)>
+    <Fact>
     Public Sub CPGroupingByRandomDrawGivesEachDriverOneOrderFrom1ToN()
         NewEvent(10)
         Grouping.SetOrderType(0, CRaceClass.GridOrder.Random)
@@ -106,7 +102,7 @@ Public Class GroupingTests
         Assert.Equal({"Heat 3/1"}, Values("SELECT cp_heat || '/' || cp_car_no FROM entries WHERE cp_order = 1"))
     End Sub
 
-    <Fact(Skip:=WaitsForEvt)>
+    <Fact>
     Public Sub QFGroupingSameOrderAsCPCopiesTheCPHeats()
         NewEvent(10)
         Exec("UPDATE classes SET qf_heat_max_size = 10")
@@ -119,7 +115,7 @@ Public Class GroupingTests
         Assert.Equal({"3"}, Values("SELECT qf_heat_count FROM classes"))
     End Sub
 
-    <Fact(Skip:=WaitsForEvt)>
+    <Fact>
     Public Sub QFGroupingByBestLapRanksFromTheCPRuns()
         Dim vEvent As CEvent = NewEvent(5)
         Exec("UPDATE classes SET qf_heat_max_size = 5")
@@ -137,7 +133,7 @@ Public Class GroupingTests
         Assert.Equal({"Heat 1/1/D4", "Heat 1/2/D1", "Heat 1/3/D5", "Heat 1/4/D2", "Heat 1/5/D3"}, GridRows(vEvent.DataTableQFDriverList, "qf"))
     End Sub
 
-    <Fact(Skip:=WaitsForEvt)>
+    <Fact>
     Public Sub FinalGroupingFillsMainAWithItsSizeThenMainBAndC()
         Dim vEvent As CEvent = NewEvent(20)
         Grouping.SetOrderType(2, CRaceClass.GridOrder.Input)
@@ -150,7 +146,7 @@ Public Class GroupingTests
         Assert.Equal({"Main A/1/D1", "Main A/10/D10", "Main B/1/D11", "Main C/2/D20"}, {vRows(0), vRows(9), vRows(10), vRows(19)})
     End Sub
 
-    <Fact(Skip:=WaitsForEvt)>
+    <Fact>
     Public Sub UnsupportedSettingsFallBackToEntryOrderAndNameTheClass()
         Dim vEvent As CEvent = NewEvent(3, 3)
         Exec("UPDATE classes SET cp_grid_order = @p0 WHERE id = 2", CInt(CRaceClass.GridOrder.BestLap))
@@ -168,7 +164,7 @@ Public Class GroupingTests
         Assert.Equal({"2", "2"}, Values("SELECT qf_heat_count FROM classes ORDER BY id"))
     End Sub
 
-    <Fact(Skip:=WaitsForEvt)>
+    <Fact>
     Public Sub QFRegroupRanksByLapsAndTimeOfTheQFRuns()
         Dim vEvent As CEvent = NewEvent(4)
         Exec("UPDATE classes SET final_grid_order = @p0, qf_heat_max_size = 2", CInt(CRaceClass.GridOrder.LapAndTime))
@@ -183,7 +179,7 @@ Public Class GroupingTests
         Assert.Equal({"Heat 1/1/D1", "Heat 1/2/D4", "Heat 2/1/D3", "Heat 2/2/D2"}, GridRows(vEvent.DataTableQFDriverList, "qf"))
     End Sub
 
-    <Fact(Skip:=WaitsForDataA)>
+    <Fact>
     Public Sub FinalGroupingByPointsSumsTheCountedQFRounds()
         Dim vEvent As CEvent = NewEvent(3)
         vEvent.QFRaceCount = 2

@@ -1,5 +1,22 @@
+''' <summary>
+''' Asks for the file of drivers to import into the class shown in TextBoxClassName; the caller
+''' reads TextBoxFileName after OK.
+''' </summary>
 Public Class DialogDriverImp
-    Inherits System.Windows.Forms.Form
-    Friend WithEvents TextBoxClassName As New TextBox
-    Friend WithEvents TextBoxFileName As New TextBox
+
+    Private Sub ButtonBrowse_Click(sender As Object, e As EventArgs) Handles ButtonBrowse.Click
+        If TextBoxFileName.Text <> "" Then OpenFileDialogDriver.FileName = TextBoxFileName.Text
+        If OpenFileDialogDriver.ShowDialog(Me) = DialogResult.OK Then
+            TextBoxFileName.Text = OpenFileDialogDriver.FileName
+        End If
+    End Sub
+
+    Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
+        DialogResult = DialogResult.OK
+    End Sub
+
+    Private Sub ButtonCancel_Click(sender As Object, e As EventArgs) Handles ButtonCancel.Click
+        DialogResult = DialogResult.Cancel
+    End Sub
+
 End Class

@@ -49,36 +49,11 @@ Public Class LiveUploadTests
         Return If(File.Exists(vPath), File.ReadAllText(vPath), Nothing)
     End Function
 
-    ' Runs pJob on a thread of its own whose timer closes each message box it shows (a MsgBox
-    ' would block the test); returns the job's result and the messages in order.
+    ' Runs pJob, answering each message box it shows (a MsgBox would block the test); returns the
+    ' job's result and the messages in order.
     Private Shared Function WithMessages(pJob As Func(Of Boolean), ByRef pMessages As List(Of String)) As Boolean
-        Dim vMessages As New List(Of String)
         Dim vResult As Boolean
-        Dim vError As Exception = Nothing
-        Dim vThread As New Threading.Thread(
-            Sub()
-                Dim vTimer As New Timer With {.Interval = 50}
-                AddHandler vTimer.Tick,
-                    Sub()
-                        For Each vForm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                            Dim vText = vForm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                            vMessages.Add(If(vText Is Nothing, vForm.Text, CStr(vText.GetValue(vForm))))
-                            vForm.Close()
-                        Next
-                    End Sub
-                vTimer.Start()
-                Try
-                    vResult = pJob()
-                Catch ex As Exception
-                    vError = ex
-                End Try
-                vTimer.Dispose()
-            End Sub)
-        vThread.SetApartmentState(Threading.ApartmentState.STA)
-        vThread.Start()
-        vThread.Join()
-        If vError IsNot Nothing Then Throw New Exception("job failed", vError)
-        pMessages = vMessages
+        pMessages = Answering(Sub() vResult = pJob())
         Return vResult
     End Function
 

@@ -9,6 +9,9 @@ Imports System.Reflection
 ''' </summary>
 Public Module RaceFixture
     Public Function StartRace() As Race.FormMain
+        For Each vOpen As Form In Application.OpenForms.Cast(Of Form).ToList()
+            vOpen.Close()
+        Next
         Dim vDir As String = Path.Combine(Path.GetTempPath(), "RaceTests_" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(vDir)
         Environment.CurrentDirectory = vDir

@@ -16,6 +16,17 @@ Public Class DialogCopies
         Return ComboBoxPrinter.SelectedItem.ToString
     End Function
 
+    ''' <summary>
+    ''' Called first in each PrintPage handler. Mono's printer graphics draw lines in hundredths of an
+    ''' inch but place text in points, so text lands 100/72 times too far right and down and off the
+    ''' page. Points scaled by 0.72 put both where the handlers mean them; text prints at 0.72 of its size.
+    ''' The graphics is kept from page to page, so the scale is set, not multiplied.
+    ''' </summary>
+    Public Shared Sub SetPageUnits(pGraphics As Graphics)
+        pGraphics.PageUnit = GraphicsUnit.Point
+        pGraphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
+    End Sub
+
     Private Sub UpdatePrinterList()
         Dim vLast As String = GetPrinterName()
         ComboBoxPrinter.Items.Clear()

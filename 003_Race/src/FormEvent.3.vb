@@ -128,6 +128,7 @@ Partial Public Class FormEvent
     End Sub
 
     Private Sub PrintDocumentDriver_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocumentDriver.PrintPage
+        DialogCopies.SetPageUnits(e.Graphics)
 
         ' ClassesPerColumn is used as the number of columns per page. ColumnPitch is the distance
         ' between the columns in page units.
@@ -232,6 +233,7 @@ Partial Public Class FormEvent
     End Sub
 
     Private Sub PrintDocumentCPGrouping_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocumentCPGrouping.PrintPage
+        DialogCopies.SetPageUnits(e.Graphics)
 
         Const ClassesPerColumn As Integer = 2
         Const LinesPerColumn As Integer = 54
@@ -566,6 +568,7 @@ Partial Public Class FormEvent
     End Sub
 
     Private Sub PrintDocumentQFGrouping_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocumentQFGrouping.PrintPage
+        DialogCopies.SetPageUnits(e.Graphics)
 
         Const ClassesPerColumn As Integer = 2
         Const LinesPerColumn As Integer = 54

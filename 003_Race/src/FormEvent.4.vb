@@ -33,6 +33,7 @@ Partial Public Class FormEvent
     End Sub
 
     Private Sub PrintDocumentFinalGrouping_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocumentFinalGrouping.PrintPage
+        DialogCopies.SetPageUnits(e.Graphics)
 
         Dim mLeft As Single = e.MarginBounds.Left
         Dim mTop As Single = e.MarginBounds.Top

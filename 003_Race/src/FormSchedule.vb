@@ -427,6 +427,7 @@ Public Class FormSchedule
     End Sub
 
     Private Sub PrintDocumentSchedule_PrintPage(sender As Object, e As Drawing.Printing.PrintPageEventArgs) Handles PrintDocumentSchedule.PrintPage
+        DialogCopies.SetPageUnits(e.Graphics)
         Dim LeftMargin As Single = e.MarginBounds.Left
         Dim TopMargin As Single = e.MarginBounds.Top
         Dim RightMargin As Single = e.MarginBounds.Right
@@ -536,6 +537,7 @@ Public Class FormSchedule
     End Sub
 
     Private Sub PrintDocumentScheduleSimple_PrintPage(sender As Object, e As Drawing.Printing.PrintPageEventArgs) Handles PrintDocumentScheduleSimple.PrintPage
+        DialogCopies.SetPageUnits(e.Graphics)
         Dim LeftMargin As Single = e.MarginBounds.Left
         Dim TopMargin As Single = e.MarginBounds.Top
         Dim RightMargin As Single = e.MarginBounds.Right

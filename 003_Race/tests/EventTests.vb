@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 Imports System.Reflection
 Imports Race
 
@@ -28,18 +27,10 @@ Public Class EventTests
         Return vClass
     End Function
 
-    ''' <summary>Entries by SQL until CRaceDriver.Write's InsertEntry is merged.</summary>
+    ''' <summary>An entry written as FormEvent's driver dialog writes it.</summary>
     Private Sub InsertEntry(pEventId As Integer, pClassId As Integer, pTpNo As String, pName As String)
-        Using vConn As New SQLiteConnection("Data Source=Race.db")
-            vConn.Open()
-            Using vCmd As New SQLiteCommand("INSERT INTO entries (event_id, class_id, tp_no, driver_name) VALUES (@e, @c, @t, @n)", vConn)
-                vCmd.Parameters.AddWithValue("@e", pEventId)
-                vCmd.Parameters.AddWithValue("@c", pClassId)
-                vCmd.Parameters.AddWithValue("@t", pTpNo)
-                vCmd.Parameters.AddWithValue("@n", pName)
-                vCmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Dim vDriver As New Race.CRaceDriver With {.EventID = pEventId, .ClassID = pClassId, .TpNo = pTpNo, .DriverName = pName}
+        vDriver.Write()
     End Sub
 
     Private Function DriverNames(pEventId As Integer, pClassId As Integer) As String

@@ -6,7 +6,7 @@
 Public Class UserControlClassOrder
 
     Public Const PitchY As Integer = 28
-    Public Const Margin As Integer = 4
+    Public Const CardMargin As Integer = 4
 
     Public ID As Integer
     Public MovedFlg As Boolean
@@ -35,7 +35,7 @@ Public Class UserControlClassOrder
         Set(value As Integer)
             mOrder = value
             LabelOrder.Text = value.ToString
-            Location = New Point(Margin + ScrollPos().X, Margin + (value - 1) * PitchY + ScrollPos().Y)
+            Location = New Point(CardMargin + ScrollPos().X, CardMargin + (value - 1) * PitchY + ScrollPos().Y)
         End Set
     End Property
 
@@ -54,7 +54,7 @@ Public Class UserControlClassOrder
     ''' Then the dialog renumbers the cards.
     ''' </summary>
     Friend Sub DropAt(pLocation As Point)
-        Dim vOrder As Integer = CInt(Math.Floor((pLocation.Y - ScrollPos().Y - Margin + PitchY / 2) / PitchY)) + 1
+        Dim vOrder As Integer = CInt(Math.Floor((pLocation.Y - ScrollPos().Y - CardMargin + PitchY / 2) / PitchY)) + 1
         MovedFlg = True
         Order = Math.Max(1, vOrder)
         Dim vForm As DialogClassOrder = ClassOrder()

@@ -8,7 +8,7 @@ Public Class UserControlDriver
     ' Five heats fill FormHeatEdit's panel (830 wide); its 20 car numbers (carNoMax) fit in height.
     Public Const PitchX As Integer = 165
     Public Const PitchY As Integer = 24
-    Public Const Margin As Integer = 3
+    Public Const CardMargin As Integer = 3
     Private Const HeatMax As Integer = 99
     Private Const CarNoMax As Integer = 20
 
@@ -76,7 +76,7 @@ Public Class UserControlDriver
 
     Private Sub PlaceCard()
         Dim vScroll As Point = ScrollPos()
-        Location = New Point(Margin + (mHeat - 1) * PitchX + vScroll.X, Margin + (mCarNo - 1) * PitchY + vScroll.Y)
+        Location = New Point(CardMargin + (mHeat - 1) * PitchX + vScroll.X, CardMargin + (mCarNo - 1) * PitchY + vScroll.Y)
         ' Finals show their heats as letters, as FormHeatEdit stores them ("Main B" is heat 2).
         Dim vForm As FormHeatEdit = HeatEdit()
         If vForm IsNot Nothing AndAlso vForm.RoundType = CDecoder_Base.RoundCdType.rcFinal AndAlso mHeat >= 1 AndAlso mHeat <= 26 Then
@@ -92,8 +92,8 @@ Public Class UserControlDriver
     ''' </summary>
     Friend Sub DropAt(pLocation As Point)
         Dim vScroll As Point = ScrollPos()
-        Dim vHeat As Integer = CInt(Math.Floor((pLocation.X - vScroll.X - Margin + PitchX / 2) / PitchX)) + 1
-        Dim vCarNo As Integer = CInt(Math.Floor((pLocation.Y - vScroll.Y - Margin + PitchY / 2) / PitchY)) + 1
+        Dim vHeat As Integer = CInt(Math.Floor((pLocation.X - vScroll.X - CardMargin + PitchX / 2) / PitchX)) + 1
+        Dim vCarNo As Integer = CInt(Math.Floor((pLocation.Y - vScroll.Y - CardMargin + PitchY / 2) / PitchY)) + 1
         MovedFlg = True
         mHeat = Math.Min(HeatMax, Math.Max(1, vHeat))
         CarNo = Math.Min(CarNoMax, Math.Max(1, vCarNo))

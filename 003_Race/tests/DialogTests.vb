@@ -49,16 +49,16 @@ Public Class DialogTests
             ' Scrolled two heats to the right: the first visible column is heat 3.
             vForm.Panel1.AutoScrollPosition = New Point(2 * UserControlDriver.PitchX, 0)
             Assert.Equal(-2 * UserControlDriver.PitchX, vForm.AutoScrollPos.X)
-            Assert.Equal(New Point(UserControlDriver.Margin, UserControlDriver.Margin), vD.Location)
+            Assert.Equal(New Point(UserControlDriver.CardMargin, UserControlDriver.CardMargin), vD.Location)
 
             ' Let go a little off the slot of the first visible column, second row.
-            vA.DropAt(New Point(UserControlDriver.Margin + 20, UserControlDriver.Margin + UserControlDriver.PitchY - 8))
+            vA.DropAt(New Point(UserControlDriver.CardMargin + 20, UserControlDriver.CardMargin + UserControlDriver.PitchY - 8))
 
             Assert.Equal({3, 2}, {vA.Heat, vA.CarNo})
             Assert.Equal({3, 1}, {vD.Heat, vD.CarNo})
             Assert.Equal({1, 1}, {vB.Heat, vB.CarNo})
             Assert.False(vA.MovedFlg)
-            Assert.Equal(New Point(UserControlDriver.Margin, UserControlDriver.Margin + UserControlDriver.PitchY), vA.Location)
+            Assert.Equal(New Point(UserControlDriver.CardMargin, UserControlDriver.CardMargin + UserControlDriver.PitchY), vA.Location)
             Assert.Equal(-2 * UserControlDriver.PitchX, vForm.AutoScrollPos.X)
         End Using
     End Sub
@@ -73,13 +73,13 @@ Public Class DialogTests
             vDialog.SetClasses(vClasses)
             Dim vCards = vDialog.Panel1.Controls.OfType(Of UserControlClassOrder).ToList()
             Dim vLast = vCards.First(Function(x) x.ID = 30)
-            Assert.Equal(UserControlClassOrder.Margin + 2 * UserControlClassOrder.PitchY, vLast.Top)
+            Assert.Equal(UserControlClassOrder.CardMargin + 2 * UserControlClassOrder.PitchY, vLast.Top)
 
-            vLast.DropAt(New Point(UserControlClassOrder.Margin, UserControlClassOrder.Margin - 10))
+            vLast.DropAt(New Point(UserControlClassOrder.CardMargin, UserControlClassOrder.CardMargin - 10))
 
             Assert.Equal({30, 10, 20}, vDialog.GetOrderedClassIds())
-            Assert.Equal(UserControlClassOrder.Margin, vLast.Top)
-            Assert.Equal(UserControlClassOrder.Margin + 2 * UserControlClassOrder.PitchY, vCards.First(Function(x) x.ID = 20).Top)
+            Assert.Equal(UserControlClassOrder.CardMargin, vLast.Top)
+            Assert.Equal(UserControlClassOrder.CardMargin + 2 * UserControlClassOrder.PitchY, vCards.First(Function(x) x.ID = 20).Top)
         End Using
     End Sub
 

@@ -60,6 +60,7 @@ Partial Class DialogEventDriver
         Me.TextBoxClassName.Name = "TextBoxClassName"
         Me.TextBoxClassName.Size = New System.Drawing.Size(250, 19)
         Me.TextBoxClassName.ReadOnly = True
+        Me.TextBoxClassName.TabStop = False
         Me.TextBoxClassName.TabIndex = 1
         '
         'LabelTpNo

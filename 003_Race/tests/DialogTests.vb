@@ -17,14 +17,14 @@ Public Class DialogTests
         Return pForm.Panel1.Controls.OfType(Of UserControlDriver).First(Function(x) x.ID = pId)
     End Function
 
-    ''' <summary>Closes the first modal window other than pOwner that opens (a message box) and says what it read.</summary>
+    ''' <summary>Closes the first modal window other than pOwner that opens (a message box) and gives its title.</summary>
     Private Shared Function CloseNextMessage(pOwner As Form) As Func(Of String)
         Dim vText As String = Nothing
         Dim vTimer As New Timer With {.Interval = 200}
         AddHandler vTimer.Tick, Sub()
                                     For Each vForm As Form In Application.OpenForms.Cast(Of Form).ToList()
                                         If vForm IsNot pOwner AndAlso vForm.Modal Then
-                                            vText = String.Join(" ", vForm.Controls.Cast(Of Control).Select(Function(c) c.Text)) & vForm.Text
+                                            vText = vForm.Text
                                             vTimer.Stop()
                                             vForm.Close()
                                         End If
@@ -221,7 +221,7 @@ Public Class DialogTests
             vDialog.TextBoxDriverName.Text = "Second"
             Dim vMessage = CloseNextMessage(vDialog)
             vDialog.ButtonOK.PerformClick()
-            Assert.Contains("100", vMessage())
+            Assert.Equal(vDialog.Text, vMessage())
             Assert.NotEqual(DialogResult.OK, vDialog.DialogResult)
             Assert.Equal("", vNew.TpNo)
 

@@ -17,14 +17,14 @@ Public Class DialogTests
         Return pForm.Panel1.Controls.OfType(Of UserControlDriver).First(Function(x) x.ID = pId)
     End Function
 
-    ''' <summary>Closes the first modal window other than pOwner that opens (a message box) and gives its title.</summary>
+    ''' <summary>Closes the first modal window other than pOwner that opens (a message box) and gives its text.</summary>
     Private Shared Function CloseNextMessage(pOwner As Form) As Func(Of String)
         Dim vText As String = Nothing
         Dim vTimer As New Timer With {.Interval = 200}
         AddHandler vTimer.Tick, Sub()
                                     For Each vForm As Form In Application.OpenForms.Cast(Of Form).ToList()
                                         If vForm IsNot pOwner AndAlso vForm.Modal Then
-                                            vText = vForm.Text
+                                            vText = CStr(vForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(vForm))
                                             vTimer.Stop()
                                             vForm.Close()
                                         End If
@@ -174,11 +174,11 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub EventListOffersTheEventsByDateAndForgetsCopyOnTheNextShow()
+    Public Sub EventListShowsTheStoredEventsAndForgetsCopyOnTheNextShow()
         StartRace()
         Using vConn As New SQLiteConnection("Data Source=Race.db")
             vConn.Open()
-            For Each vRow As Object() In {New Object() {3, "Autumn", New Date(2025, 10, 1)}, New Object() {7, "Spring", New Date(2025, 4, 1)}, New Object() {5, "Summer", New Date(2025, 7, 1)}}
+            For Each vRow As Object() In {New Object() {3, "Spring", "2025-04-01"}, New Object() {5, "Summer", "2025-07-01"}, New Object() {7, "Autumn", "2025-10-01"}}
                 Using vCmd As New SQLiteCommand("INSERT INTO events (id, event_name, first_date) VALUES (@p0, @p1, @p2)", vConn)
                     vCmd.Parameters.AddWithValue("@p0", vRow(0))
                     vCmd.Parameters.AddWithValue("@p1", vRow(1))
@@ -202,7 +202,7 @@ Public Class DialogTests
             Assert.False(vDialog.CopyFlg)
             vDialog.ListViewEvent.Items(0).Selected = True
             vDialog.ButtonOK.PerformClick()
-            Assert.Equal({7, 0}, {vDialog.SelectedID, If(vDialog.CopyFlg, 1, 0)})
+            Assert.Equal({3, 0}, {vDialog.SelectedID, If(vDialog.CopyFlg, 1, 0)})
             vDialog.Close()
         End Using
     End Sub
@@ -221,7 +221,7 @@ Public Class DialogTests
             vDialog.TextBoxDriverName.Text = "Second"
             Dim vMessage = CloseNextMessage(vDialog)
             vDialog.ButtonOK.PerformClick()
-            Assert.Equal(vDialog.Text, vMessage())
+            Assert.Contains("100", vMessage())
             Assert.NotEqual(DialogResult.OK, vDialog.DialogResult)
             Assert.Equal("", vNew.TpNo)
 

@@ -6,7 +6,6 @@ Imports System.Windows.Forms
 Imports Race
 
 Public Class DialogTests
-    Private Const WaitsForEntryQueries As String = "needs the entry and suggestion queries of CDatabaseRead/CDatabaseWrite (branch dataA)"
 
     Private Shared Function Forms() As Object
         Return GetType(FormMain).Assembly.GetType("Race.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
@@ -207,7 +206,7 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact(Skip:=WaitsForEntryQueries)>
+    <Fact>
     Public Sub DriverDialogRefusesANewDriverWithAUsedTransponderNumber()
         StartRace()
         Dim vUsed As New CRaceDriver With {.EventID = 1, .ClassID = 1, .TpNo = "100", .DriverName = "First", .DriverSub = "", .DriverTeam = ""}
@@ -236,7 +235,7 @@ Public Class DialogTests
         End Using
     End Sub
 
-    <Fact(Skip:=WaitsForEntryQueries)>
+    <Fact>
     Public Sub DriverDialogSuggestsEarlierDriversAndHidesAndRestoresThem()
         StartRace()
         For Each vName In {"Yamada", "Yamamoto"}

@@ -13,7 +13,8 @@ Imports Race
 Public Class PrintScreenTests
     Private Shared ReadOnly PdfDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
 
-    Private ReadOnly mName As String = "Test" & Guid.NewGuid().ToString("N").Substring(0, 6)
+    ' Digits only: a pair such as "ff" comes back from the PDF as one ligature character.
+    Private ReadOnly mName As String = "Test" & New Random().Next(100000, 1000000)
 
     Public Sub New()
         Assert.Contains("PDF", PrinterSettings.InstalledPrinters.Cast(Of String))
@@ -41,7 +42,7 @@ Public Class PrintScreenTests
     ''' </summary>
     Private Function Printed(pJob As Action, Optional pCopies As Integer = 1) As List(Of List(Of String))
         Directory.CreateDirectory(PdfDir)
-        Dim vSeen As New HashSet(Of String)(Directory.GetFiles(PdfDir, "*.pdf"))
+        Dim vBefore As String() = Directory.GetFiles(PdfDir, "*.pdf")
         Dim vMessages As List(Of String) = Answering(pJob,
             Sub(f)
                 CType(f.Controls.Find("ComboBoxPrinter", True)(0), ComboBox).SelectedItem = "PDF"
@@ -50,21 +51,16 @@ Public Class PrintScreenTests
             End Sub)
         Assert.Equal({"印刷完了"}, vMessages)
 
-        ' Other programs may print at the same time: the PDF is the new one that names this event.
+        ' Other programs may print at the same time: the PDF is the new, whole one that names this event.
         Dim vText As String = Nothing
-        Dim vSizes As New Dictionary(Of String, Long)
         Dim vWait As Stopwatch = Stopwatch.StartNew()
         Do While vText Is Nothing
             Assert.True(vWait.Elapsed.TotalSeconds < 60, "no new PDF of " & mName & " in " & PdfDir)
             Threading.Thread.Sleep(500)
-            For Each vNew As String In Directory.GetFiles(PdfDir, "*.pdf").Where(Function(f) Not vSeen.Contains(f))
-                Dim vSize As Long = New FileInfo(vNew).Length
-                If vSizes.ContainsKey(vNew) AndAlso vSizes(vNew) = vSize Then
-                    Dim vWords As String = PdfWords(vNew)
-                    If vWords IsNot Nothing Then vSeen.Add(vNew)
-                    If vWords IsNot Nothing AndAlso vWords.Contains(">" & mName & "<") Then vText = vWords
-                End If
-                vSizes(vNew) = vSize
+            For Each vNew As String In Directory.GetFiles(PdfDir, "*.pdf").Except(vBefore)
+                If Not File.ReadAllText(vNew).TrimEnd().EndsWith("%%EOF") Then Continue For
+                Dim vWords As String = PdfWords(vNew)
+                If vWords IsNot Nothing AndAlso vWords.Contains(">" & mName & "<") Then vText = vWords
             Next
         Loop
 
@@ -72,7 +68,7 @@ Public Class PrintScreenTests
         For Each vPage As String In vText.Split({"<page "}, StringSplitOptions.RemoveEmptyEntries).Skip(1)
             ' Columns start every 350 hundredths of an inch from the 100 margin; the PDF is in points.
             Dim vWords = Regex.Matches(vPage, "<word xMin=""([\d.]+)"" yMin=""([\d.]+)""[^>]*>(.*?)</word>").Cast(Of Match).
-                Select(Function(m) New With {.X = CDbl(m.Groups(1).Value), .Y = Math.Round(CDbl(m.Groups(2).Value)), .Text = Net.WebUtility.HtmlDecode(m.Groups(3).Value)}).ToList()
+                Select(Function(m) New With {.X = Val(m.Groups(1).Value), .Y = Math.Round(Val(m.Groups(2).Value)), .Text = Net.WebUtility.HtmlDecode(m.Groups(3).Value)}).ToList()
             Dim vFooter As Double = vWords.Max(Function(w) w.Y)
             Dim vColumns As New List(Of String)
             For Each vColumn In vWords.Where(Function(w) w.Y < vFooter).GroupBy(Function(w) CInt(Math.Floor((w.X / 0.72 - 90) / 350))).OrderBy(Function(g) g.Key)
@@ -87,7 +83,7 @@ Public Class PrintScreenTests
         Return vPages
     End Function
 
-    ''' <summary>pdftotext -bbox of a PDF, or Nothing while the file is not yet whole.</summary>
+    ''' <summary>pdftotext -bbox of a PDF, or Nothing when it cannot be read.</summary>
     Private Shared Function PdfWords(pFile As String) As String
         Dim vInfo As New ProcessStartInfo("pdftotext", "-bbox """ & pFile & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         Using vProcess As Process = Process.Start(vInfo)
@@ -132,7 +128,7 @@ Public Class PrintScreenTests
         Return vForm
     End Function
 
-    ''' <summary>FormSchedule as Event Settings' Schedule button opens it; a missing plan is generated (Yes).</summary>
+    ''' <summary>The time schedule window, shown; a missing plan is generated from the event (Yes).</summary>
     Private Function ScheduleForm() As FormSchedule
         Dim vForm As FormSchedule = Race.My.MyProject.Forms.FormSchedule
         Dim vSchedule As Reflection.FieldInfo = GetType(FormSchedule).GetField("Schedule", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

@@ -310,6 +310,8 @@ Partial Public Class FormEvent
     ''' </summary>
     Private Sub UpdateClassInfo()
 
+        ' After a class is deleted the combo can still hold its old index, or none.
+        If ComboBoxClass.SelectedIndex < 0 OrElse ComboBoxClass.SelectedIndex >= FormMain.mEvent.ClassList.Count Then Return
         Dim mCBClassID As Integer = FormMain.mEvent.ClassList(ComboBoxClass.SelectedIndex).ID
         Dim mRaceClass As CRaceClass = New CRaceClass
         With FormMain.mEvent

@@ -168,8 +168,9 @@ Partial Public Class FormEvent
 
 
     ''' <summary>
-    ''' Tabs 3 to 5 reload their grids each time they are selected, so changes made on other tabs
-    ''' show up. Tabs 0 to 2 need no refresh.
+    ''' Tabs 2 to 5 reload their grids each time they are selected, so changes made on other tabs
+    ''' show up and the hidden columns stay hidden (a grid filled on a hidden tab makes its columns
+    ''' anew when first shown). Tabs 0 and 1 need no refresh.
     ''' </summary>
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
 
@@ -178,6 +179,7 @@ Partial Public Class FormEvent
                 Case 0
                 Case 1
                 Case 2
+                    UpdateDriverList()
                 Case 3
                     UpdateCPDriverList()
                 Case 4

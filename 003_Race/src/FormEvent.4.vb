@@ -229,6 +229,8 @@ Partial Public Class FormEvent
 
     Private Sub ButtonDriverImport_Click(sender As Object, e As EventArgs) Handles ButtonDriverImport.Click
 
+        ' As Add, Edit and Delete: nothing to import into while the event has no class.
+        If ComboBoxDriverClass.SelectedIndex = -1 Then Return
         'ダイアログボックス表示
         DialogDriverImp.TextBoxClassName.Text = ComboBoxDriverClass.SelectedItem.ToString()
         If DialogDriverImp.ShowDialog() <> DialogResult.OK Then Return

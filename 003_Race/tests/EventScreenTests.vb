@@ -204,6 +204,8 @@ Public Class EventScreenTests
     <Fact>
     Public Sub TenDriversAreImportedFromAFileIntoTheSelectedClass()
         AddEvent("Spring Cup")
+        ' Without a class there is nothing to import into.
+        Assert.Empty(Answering(Sub() Click(mForm, "ButtonDriverImport_Click")))
         AddClass("Open", 4, CRaceClass.GridOrder.BestLap, 8)
         AddClass("Stock", 6, CRaceClass.GridOrder.Untouched, 9)
         Dim vLines As New List(Of String) From {"201" & vbTab & "Ｔａｒｏ　Ｙａｍａｄａ" & vbTab & "やまだ　たろう" & vbTab & "Ｔｅａｍ１", ""}

@@ -228,7 +228,7 @@ Public Class EventScreenTests
     End Sub
 
     <Fact>
-    Public Sub ADriverOfAnEarlierEventIsSuggestedAndCanBeHiddenAndRestored()
+    Public Sub ADriverOfAnEarlierEventIsOfferedAndUsedForTheNewEvent()
         AddEvent("Spring Cup")
         AddClass("Open", 4, CRaceClass.GridOrder.BestLap, 8)
         mForm.TabControl1.SelectedIndex = 2
@@ -236,26 +236,20 @@ Public Class EventScreenTests
         AddEvent("Autumn Cup")
         AddClass("Touring", 4, CRaceClass.GridOrder.BestLap, 8)
 
-        Dim vSeen As New List(Of Integer)
+        ' Hiding and restoring a candidate are tried on the dialog itself (DialogTests).
+        Dim vOffered As Integer
         Answering(Sub() Click(mForm, "ButtonDriverAdd_Click"),
                   Sub(d)
                       Dim vDialog = CType(d, DialogEventDriver)
                       vDialog.TextBoxDriverName.Text = "yama"
-                      vSeen.Add(vDialog.ListViewSuggest.Items.Count)
-                      vDialog.ListViewSuggest.Items(0).Selected = True
-                      vDialog.ButtonHide.PerformClick()
-                      vSeen.Add(vDialog.ListViewSuggest.Items.Count)
-                      vDialog.CheckBoxShowHidden.Checked = True
-                      vDialog.ListViewSuggest.Items(0).Selected = True
-                      vDialog.ButtonRestore.PerformClick()
-                      vDialog.CheckBoxShowHidden.Checked = False
+                      vOffered = vDialog.ListViewSuggest.Items.Count
                       vDialog.ListViewSuggest.Items(0).Selected = True
                       vDialog.ButtonUse.PerformClick()
                       vDialog.ButtonOK.PerformClick()
                   End Sub)
 
-        Assert.Equal({1, 0}, vSeen)
-        Assert.Equal({"Taro Yamada"}, GridColumn("driver_name"))
+        Assert.Equal(1, vOffered)
         Assert.Equal({"101"}, GridColumn("tp_no"))
+        Assert.Equal({"Taro Yamada"}, GridColumn("driver_name"))
     End Sub
 End Class

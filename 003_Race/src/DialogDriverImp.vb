@@ -12,6 +12,12 @@ Public Class DialogDriverImp
     End Sub
 
     Private Sub ButtonOK_Click(sender As Object, e As EventArgs) Handles ButtonOK.Click
+        ' The import deletes the class's drivers before it opens the file, so a file that is not
+        ' there is refused here.
+        If TextBoxFileName.Text <> "" AndAlso Not IO.File.Exists(TextBoxFileName.Text) Then
+            MsgBox(TextBoxFileName.Text & " is not found.")
+            Return
+        End If
         DialogResult = DialogResult.OK
     End Sub
 

@@ -272,4 +272,13 @@ Public Class DialogTests
             vDialog.Close()
         End Using
     End Sub
+    <Fact>
+    Public Sub ImportDialogRefusesAFileThatIsNotThere()
+        StartRace()
+        Dim vDialog As New DialogDriverImp
+        vDialog.TextBoxFileName.Text = "nope.txt"
+        Assert.Equal({"nope.txt is not found."}, Answering(Sub() UiDriver.Click(vDialog, "ButtonOK_Click")))
+        Assert.NotEqual(DialogResult.OK, vDialog.DialogResult)
+    End Sub
+
 End Class

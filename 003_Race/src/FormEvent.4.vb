@@ -230,6 +230,8 @@ Partial Public Class FormEvent
 
     Private Sub ButtonDriverImport_Click(sender As Object, e As EventArgs) Handles ButtonDriverImport.Click
 
+        ' As Add, Edit and Delete: nothing to import into while the event has no class.
+        If ComboBoxDriverClass.SelectedIndex = -1 Then Return
         'ダイアログボックス表示
         DialogDriverImp.TextBoxClassName.Text = ComboBoxDriverClass.SelectedItem.ToString()
         If DialogDriverImp.ShowDialog() <> DialogResult.OK Then Return
@@ -311,6 +313,8 @@ Partial Public Class FormEvent
     ''' </summary>
     Private Sub UpdateClassInfo()
 
+        ' After a class is deleted the combo can still hold its old index, or none.
+        If ComboBoxClass.SelectedIndex < 0 OrElse ComboBoxClass.SelectedIndex >= FormMain.mEvent.ClassList.Count Then Return
         Dim mCBClassID As Integer = FormMain.mEvent.ClassList(ComboBoxClass.SelectedIndex).ID
         Dim mRaceClass As CRaceClass = New CRaceClass
         With FormMain.mEvent

@@ -17,12 +17,13 @@ Public Class DialogCopies
     End Function
 
     ''' <summary>
-    ''' Called first in each PrintPage handler. Mono's printer graphics draw lines in hundredths of an
-    ''' inch but place text in points, so text lands 100/72 times too far right and down and off the
+    ''' Called first in each PrintPage handler; only Mono needs it. Mono's printer graphics draw lines
+    ''' in hundredths of an inch but place text in points, so text lands 100/72 times too far right and down and off the
     ''' page. Points scaled by 0.72 put both where the handlers mean them; text prints at 0.72 of its size.
     ''' The graphics is kept from page to page, so the scale is set, not multiplied.
     ''' </summary>
     Public Shared Sub SetPageUnits(pGraphics As Graphics)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return
         pGraphics.PageUnit = GraphicsUnit.Point
         pGraphics.Transform = New Drawing2D.Matrix(0.72F, 0, 0, 0.72F, 0, 0)
     End Sub

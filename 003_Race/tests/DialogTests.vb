@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 Imports System.Drawing
 Imports System.Drawing.Printing
 Imports System.Reflection
@@ -175,17 +174,9 @@ Public Class DialogTests
     <Fact>
     Public Sub EventListShowsTheStoredEventsAndForgetsCopyOnTheNextShow()
         StartRace()
-        Using vConn As New SQLiteConnection("Data Source=Race.db")
-            vConn.Open()
-            For Each vRow As Object() In {New Object() {3, "Spring", "2025-04-01"}, New Object() {5, "Summer", "2025-07-01"}, New Object() {7, "Autumn", "2025-10-01"}}
-                Using vCmd As New SQLiteCommand("INSERT INTO events (id, event_name, first_date) VALUES (@p0, @p1, @p2)", vConn)
-                    vCmd.Parameters.AddWithValue("@p0", vRow(0))
-                    vCmd.Parameters.AddWithValue("@p1", vRow(1))
-                    vCmd.Parameters.AddWithValue("@p2", vRow(2))
-                    vCmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
+        For Each vRow As Object() In {New Object() {3, "Spring", "2025-04-01"}, New Object() {5, "Summer", "2025-07-01"}, New Object() {7, "Autumn", "2025-10-01"}}
+            Exec("INSERT INTO events (id, event_name, first_date) VALUES (@p0, @p1, @p2)", vRow)
+        Next
         Using vDialog As New DialogEventList
             vDialog.Show()
             Assert.Equal({"Spring", "Summer", "Autumn"}, vDialog.ListViewEvent.Items.Cast(Of ListViewItem).Select(Function(x) x.SubItems(2).Text))

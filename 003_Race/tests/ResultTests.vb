@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 Imports Race
 
 Public Class ResultTests
@@ -19,19 +18,9 @@ Public Class ResultTests
     Private Shared Sub AddRun(pRoundCd As Integer, pRoundNum As Integer, pHeat As String, pTpNo As String, pLaps As Integer, pTime As Integer,
                               pBestLap As Object, Optional pCont2 As Object = Nothing, Optional pLapAdjust As Integer = 0, Optional pTimeAdjust As Integer = 0,
                               Optional pCont3 As Object = Nothing)
-        Using vConn As New SQLiteConnection("Data Source=Race.db")
-            vConn.Open()
-            Using vCmd As New SQLiteCommand("INSERT INTO sessions (event_id, class_id, round_cd, round_num, heat, tp_no, laps, lap_adjust, session_time, time_adjust, " &
-                                            "best_lap, cont2_best_lap, cont3_best_lap) VALUES (1, 1, @rc, @rn, @h, @tp, @l, @la, @t, @ta, @b, @c2, @c3)", vConn)
-                For Each vParam In {New SQLiteParameter("@rc", pRoundCd), New SQLiteParameter("@rn", pRoundNum), New SQLiteParameter("@h", pHeat),
-                                    New SQLiteParameter("@tp", pTpNo), New SQLiteParameter("@l", pLaps), New SQLiteParameter("@la", pLapAdjust),
-                                    New SQLiteParameter("@t", pTime), New SQLiteParameter("@ta", pTimeAdjust), New SQLiteParameter("@b", If(pBestLap, DBNull.Value)),
-                                    New SQLiteParameter("@c2", If(pCont2, DBNull.Value)), New SQLiteParameter("@c3", If(pCont3, DBNull.Value))}
-                    vCmd.Parameters.Add(vParam)
-                Next
-                vCmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Exec("INSERT INTO sessions (event_id, class_id, round_cd, round_num, heat, tp_no, laps, lap_adjust, session_time, time_adjust, " &
+             "best_lap, cont2_best_lap, cont3_best_lap) VALUES (1, 1, @p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10)",
+             pRoundCd, pRoundNum, pHeat, pTpNo, pLaps, pLapAdjust, pTime, pTimeAdjust, If(pBestLap, DBNull.Value), If(pCont2, DBNull.Value), If(pCont3, DBNull.Value))
     End Sub
 
     Private Function Column(pTable As DataTable, pName As String) As List(Of String)

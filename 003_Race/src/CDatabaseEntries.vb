@@ -82,10 +82,8 @@ Partial Public Class CDatabaseRead
         Dim vResult As String
         Dim vOrder As String
         If pKind = 3 Then
-            Dim vLaps As String = "s.laps + s.lap_adjust"
-            Dim vTime As String = "s.session_time + s.time_adjust * 1000"
-            Dim vBest As String = " ORDER BY " & vLaps & " DESC, " & vTime & " LIMIT 1)"
-            vResult = "(SELECT " & vLaps & vSessions & vBest & " AS result_laps, (SELECT " & vTime & vSessions & vBest & " AS result"
+            Dim vBest As String = " ORDER BY " & AdjLaps & " DESC, " & AdjTime & " LIMIT 1)"
+            vResult = "(SELECT " & AdjLaps & vSessions & vBest & " AS result_laps, (SELECT " & AdjTime & vSessions & vBest & " AS result"
             vOrder = "result IS NULL, result_laps DESC, result"
         Else
             Dim vColumn As String() = {"best_lap", "cont3_best_lap", "cont2_best_lap"}

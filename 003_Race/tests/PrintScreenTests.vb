@@ -97,7 +97,7 @@ Public Class PrintScreenTests
         Return String.Join(vbLf, pLines.SelectMany(Function(l) l))
     End Function
 
-    ''' <summary>heatArr_*.json beside Race.exe, in the event's csv folder (a backslash name on Linux).</summary>
+    ''' <summary>heatArr_*.json beside Race.exe, in the event's csv folder.</summary>
     Private Shared Function HeatArrPath(pRound As String) As String
         Return Path.GetDirectoryName(GetType(FormEvent).Assembly.Location) & "\csv\0001\heatArr_" & pRound & ".json"
     End Function

@@ -177,27 +177,33 @@ Public Class ScheduleScreenTests
 
     <Fact>
     Public Sub TimeKeeperExportWritesOneFileADayIntoTheEventsCsvFolder()
-        ' The folder is the program's folder & "\csv\0001"; on Linux the backslashes are part of one name.
-        Dim vBase As String = Path.GetDirectoryName(GetType(FormSchedule).Assembly.Location) & "\csv\0001\TimeKeeper"
+        ' The event's csv folder beside the program.
+        Dim vDir As String = Path.GetDirectoryName(GetType(FormSchedule).Assembly.Location) & "\csv\0001"
+        Dim vBase As String = vDir & "\TimeKeeper"
         Dim vFiles As String() = {vBase & ".txt", vBase & "_Day1.txt", vBase & "_Day2.txt"}
         For Each vFile In vFiles
             File.Delete(vFile)
         Next
-        Dim vOneDay As String = Nothing
+        Dim vOneDay As String = Nothing, vDay1 As String = Nothing, vDay2 As String = Nothing
         Dim vMessages = OpenSchedule(Sub(f)
                                          Click(f, "ButtonTimeKeeper_Click")
                                          vOneDay = File.ReadAllText(vFiles(0))
                                          EditStart(f, 6, "9:00")
                                          Click(f, "ButtonTimeKeeper_Click")
+                                         vDay1 = File.ReadAllText(vFiles(1))
+                                         vDay2 = File.ReadAllText(vFiles(2))
+                                         EditStart(f, 6, "")
+                                         Click(f, "ButtonTimeKeeper_Click")
                                          Click(f, "ButtonCancel_Click")
                                      End Sub)
 
         Assert.StartsWith("Spring Cup" & vbCrLf & "9:00" & vbTab & "9:05" & vbTab & "CP 1  Touring  Heat 1" & vbCrLf, vOneDay)
-        Assert.Equal("出力しました。" & vbCrLf & vFiles(1) & vbCrLf & vFiles(2), vMessages.Last)
-        Dim vDay1 As String = File.ReadAllText(vFiles(1))
+        Assert.Equal("出力しました。" & vbCrLf & vFiles(1) & vbCrLf & vFiles(2), vMessages(vMessages.Count - 2))
         Assert.StartsWith("Spring Cup Day 1" & vbCrLf & "9:00" & vbTab & "9:05" & vbTab & "CP 1  Touring  Heat 1" & vbCrLf, vDay1)
         Assert.EndsWith("9:42" & vbTab & "9:46" & vbTab & "QF 1  Buggy  Heat 1" & vbCrLf, vDay1)
-        Assert.StartsWith("Spring Cup Day 2" & vbCrLf & "9:00" & vbTab & "9:07" & vbTab & "Final 1  Touring  Main B" & vbCrLf, File.ReadAllText(vFiles(2)))
+        Assert.StartsWith("Spring Cup Day 2" & vbCrLf & "9:00" & vbTab & "9:07" & vbTab & "Final 1  Touring  Main B" & vbCrLf, vDay2)
+        ' Back to one day, the export deletes the day files it wrote before.
+        Assert.Equal({"TimeKeeper.txt"}, Directory.GetFiles(vDir, "TimeKeeper*.txt").Select(Function(f) Path.GetFileName(f)))
         For Each vFile In vFiles
             File.Delete(vFile)
         Next

@@ -521,8 +521,10 @@ Partial Public Class FormMain
                     UpdateBoard()
                 End If
             Else
-                ' While the file is missing, the board is reset on every tick.
+                ' While the file is missing, the board is reset on every tick, and the file is
+                ' loaded again when it comes back.
                 BoardAllClear()
+                fileLastUpdate = Nothing
             End If
         Catch ex As Exception
             PostExceptionLog("TimerUpdate_Tick", ex.Message)
@@ -570,9 +572,11 @@ Partial Public Class FormMain
 
     ''' <summary>
     ''' If the window is maximized when this runs, the saved size and location are those of the
-    ''' maximized window. MaxScreen records the state separately.
+    ''' maximized window. MaxScreen records the state separately. A minimized window keeps what was
+    ''' saved before.
     ''' </summary>
     Private Sub SaveScreenPos()
+        If Me.WindowState = FormWindowState.Minimized Then Return
         My.Settings.FormHight = Me.Size.Height
         My.Settings.FormWidth = Me.Size.Width
         My.Settings.FormPosX = Me.Location.X

@@ -2146,9 +2146,9 @@ Partial Public Class FormMain
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Label106.Font = New System.Drawing.Font("Meiryo UI", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.Label106.ForeColor = System.Drawing.Color.White
-        Me.Label106.Location = New System.Drawing.Point(561, 139)
+        Me.Label106.Location = New System.Drawing.Point(454, 139)
         Me.Label106.Name = "Label106"
-        Me.Label106.Size = New System.Drawing.Size(0, 20)
+        Me.Label106.Size = New System.Drawing.Size(144, 20)
         Me.Label106.TabIndex = 305
         Me.Label106.Text = "Team"
         Me.Label106.TextAlign = System.Drawing.ContentAlignment.TopCenter

@@ -70,7 +70,11 @@ Public Class CDecoderMylapsLAN
                                     Dim ret As Integer = sb.ToString().IndexOf(endMarker)
                                     Dim tmpstr As [String] = sb.ToString().Substring(0, ret)
                                     WriteRawDataFile(tmpstr)
-                                    EnqueueData(tmpstr)
+                                    Try
+                                        EnqueueData(tmpstr)
+                                    Catch ex As Exception
+                                        PostExceptionLog("EnqueueData", ex.Message)
+                                    End Try
                                     sb.Remove(0, ret + endMarker.Length)
                                 End While
                             End If
@@ -182,12 +186,14 @@ Public Class CDecoderMylapsLAN
         '受信データQをクリア
         PassDataQClear()
 
-        If _portOpen Then
+        If _portOpen AndAlso receiveThread.IsAlive Then
             '既に接続済みの場合
             Return True
-        Else
-            _portOpen = True
+        ElseIf _portOpen Then
+            '受信スレッドが終了している場合は閉じてから接続し直す
+            SerialClose()
         End If
+        _portOpen = True
 
         receiveThread = New Threading.Thread(New Threading.ThreadStart(AddressOf ReceiveData))
         receiveThread.Start()

@@ -402,8 +402,8 @@ Public Class CGrouping
                 Dim lMaxHeat As Integer = lClassesTable.Rows(lcr)("final_heat_max_size")
                 ' Main A takes final_heat_max_size_a entries, and the rest are split by
                 ' final_heat_max_size. Example: 20 entries, an A size of 10 and another size of 8
-                ' give ceiling(10 / 8) + 1 = 3 mains.
-                Dim lHeatCount As Integer = Math.Ceiling((lEntriesTable.Rows.Count - lClassesTable.Rows(lcr)("final_heat_max_size_a")) / lMaxHeat) + 1
+                ' give ceiling(10 / 8) + 1 = 3 mains; entries that all fit in Main A give 1.
+                Dim lHeatCount As Integer = Math.Ceiling(Math.Max(lEntriesTable.Rows.Count - lClassesTable.Rows(lcr)("final_heat_max_size_a"), 0) / lMaxHeat) + 1
 
                 'DB更新
                 FormMain.mEvent.UpdateClassHeatCount(lclass_id, CDecoder_Base.RoundCdType.rcFinal, lHeatCount)

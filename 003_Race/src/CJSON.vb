@@ -13,8 +13,9 @@ Public Module CJson
             WriteString(sb, CStr(pValue))
         ElseIf TypeOf pValue Is Boolean Then
             sb.Append(If(CBool(pValue), "true", "false"))
-        ElseIf TypeOf pValue Is Integer OrElse TypeOf pValue Is Long OrElse TypeOf pValue Is Short OrElse TypeOf pValue Is Byte Then
-            sb.Append(Convert.ToInt64(pValue).ToString(System.Globalization.CultureInfo.InvariantCulture))
+        ElseIf TypeOf pValue Is Integer OrElse TypeOf pValue Is Long OrElse TypeOf pValue Is Short OrElse TypeOf pValue Is Byte OrElse
+                TypeOf pValue Is UInteger OrElse TypeOf pValue Is ULong OrElse TypeOf pValue Is UShort OrElse TypeOf pValue Is SByte Then
+            sb.Append(Convert.ToString(pValue, System.Globalization.CultureInfo.InvariantCulture))
         ElseIf TypeOf pValue Is Double OrElse TypeOf pValue Is Single OrElse TypeOf pValue Is Decimal Then
             ' Decimal passes through Double, so digits beyond double precision are lost.
             Dim lD As Double = Convert.ToDouble(pValue)
@@ -26,8 +27,8 @@ Public Module CJson
                 ' point, so 1.5 is never written as "1,5".
                 sb.Append(lD.ToString("R", System.Globalization.CultureInfo.InvariantCulture))
             End If
-        ElseIf TypeOf pValue Is IDictionary(Of String, Object) Then
-            WriteObject(sb, CType(pValue, IDictionary(Of String, Object)))
+        ElseIf TypeOf pValue Is IDictionary Then
+            WriteObject(sb, CType(pValue, IDictionary))
         ElseIf TypeOf pValue Is IEnumerable Then
             WriteArray(sb, CType(pValue, IEnumerable))
         Else
@@ -35,13 +36,13 @@ Public Module CJson
         End If
     End Sub
 
-    Private Sub WriteObject(sb As System.Text.StringBuilder, pDict As IDictionary(Of String, Object))
+    Private Sub WriteObject(sb As System.Text.StringBuilder, pDict As IDictionary)
         sb.Append("{")
         Dim lFirst As Boolean = True
-        For Each lKvp As KeyValuePair(Of String, Object) In pDict
+        For Each lKvp As DictionaryEntry In pDict
             If Not lFirst Then sb.Append(",")
             lFirst = False
-            WriteString(sb, lKvp.Key)
+            WriteString(sb, lKvp.Key.ToString())
             sb.Append(":")
             Write(sb, lKvp.Value)
         Next

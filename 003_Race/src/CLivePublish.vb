@@ -57,7 +57,7 @@ Public Class CLivePublish
 
         Dim lSB As New Text.StringBuilder()
         lSB.Append("{" & vbCrLf)
-        lSB.Append("  ""eventName"": """ & _event.EventName & """," & vbCrLf)
+        lSB.Append("  ""eventName"": " & CJson.Serialize(_event.EventName) & "," & vbCrLf)
         lSB.Append("  ""roundName"": """ & RoundDispName(pRoundCd) & """," & vbCrLf)
         lSB.Append("  ""footer1"": ""Printed by " & pPrintedBy & """," & vbCrLf)
         ' footer2 is the local time in the current culture's default format.
@@ -120,12 +120,12 @@ Public Class CLivePublish
             Dim lRow As DataRow = pDrivers.Rows(lIdx)
             ' carNumber is written without quotes, as a JSON number; the other fields are quoted
             ' strings.
-            lDrivers.Add("        { ""carNumber"": " & lRow(lCarColumn).ToString & ",""name"": """ & lRow("driver_name").ToString & """,""team"": """ & lRow("driver_team").ToString & """,""id"": """ & lRow("tp_no").ToString & """ }")
+            lDrivers.Add("        { ""carNumber"": " & lRow(lCarColumn).ToString & ",""name"": " & CJson.Serialize(lRow("driver_name").ToString) & ",""team"": " & CJson.Serialize(lRow("driver_team").ToString) & ",""id"": """ & lRow("tp_no").ToString & """ }")
         Next
         Dim lSB As New Text.StringBuilder()
         lSB.Append("    {" & vbCrLf)
         lSB.Append("      ""raceNumber"": " & pRaceNumber.ToString & "," & vbCrLf)
-        lSB.Append("      ""className"": """ & pClassName & """," & vbCrLf)
+        lSB.Append("      ""className"": " & CJson.Serialize(pClassName) & "," & vbCrLf)
         lSB.Append("      ""heatName"": """ & pHeatName & """," & vbCrLf)
         lSB.Append("      ""drivers"": [" & vbCrLf)
         lSB.Append(String.Join("," & vbCrLf, lDrivers.ToArray()) & vbCrLf)
@@ -538,6 +538,8 @@ Public Class CLivePublish
         For lRowIdx As Integer = 0 To lData.Rows.Count - 1
             If Not IsDBNull(lData.Rows(lRowIdx).Item("Laps")) Then
                 text &= lData.Rows(lRowIdx).Item("Laps").ToString & vbTab
+            Else
+                text &= vbTab
             End If
         Next
         text &= vbCrLf
@@ -545,6 +547,8 @@ Public Class CLivePublish
         For lRowIdx As Integer = 0 To lData.Rows.Count - 1
             If Not IsDBNull(lData.Rows(lRowIdx).Item("Race Time")) Then
                 text &= lData.Rows(lRowIdx).Item("Race Time").ToString & vbTab
+            Else
+                text &= vbTab
             End If
         Next
         text &= vbCrLf
@@ -561,14 +565,20 @@ Public Class CLivePublish
                 Case CRaceClass.RaceType.CBest3Lap
                     If Not IsDBNull(lData.Rows(lRowIdx).Item("Cont3")) Then
                         text &= CDbl(lData.Rows(lRowIdx).Item("Cont3")).ToString("0.000") & vbTab
+                    Else
+                        text &= vbTab
                     End If
                 Case CRaceClass.RaceType.GLap
                     If Not IsDBNull(lData.Rows(lRowIdx).Item("G Lap")) Then
                         text &= CDbl(lData.Rows(lRowIdx).Item("G Lap")).ToString("0.000") & vbTab
+                    Else
+                        text &= vbTab
                     End If
                 Case Else
                     If Not IsDBNull(lData.Rows(lRowIdx).Item("Best Lap")) Then
                         text &= CDbl(lData.Rows(lRowIdx).Item("Best Lap")).ToString("0.000") & vbTab
+                    Else
+                        text &= vbTab
                     End If
             End Select
         Next
@@ -627,8 +637,8 @@ Public Class CLivePublish
             ' DBNull.ToString gives an empty string, so the checks against "" below cover both
             ' null and empty cells.
             text &= "  ""position"": " & lData.Rows(lRowIdx).Item("Pos").ToString & ","
-            text &= " ""name"": """ & DriverName(lData.Rows(lRowIdx)) & ""","
-            text &= " ""team"": """ & lData.Rows(lRowIdx).Item("Team").ToString & ""","
+            text &= " ""name"": " & CJson.Serialize(DriverName(lData.Rows(lRowIdx))) & ","
+            text &= " ""team"": " & CJson.Serialize(lData.Rows(lRowIdx).Item("Team").ToString) & ","
             Select Case lRaceType
                 Case CRaceClass.RaceType.BestLap
                     If Not lData.Rows(lRowIdx).Item("Best Lap").ToString = "" Then
@@ -680,9 +690,9 @@ Public Class CLivePublish
 
         Dim lSB As New Text.StringBuilder()
         lSB.Append("{" & vbCrLf)
-        lSB.Append("  ""eventName"": """ & _event.EventName & """," & vbCrLf)
+        lSB.Append("  ""eventName"": " & CJson.Serialize(_event.EventName) & "," & vbCrLf)
         ' roundName joins the class name and numbered round, for example "Open - QF 2".
-        lSB.Append("  ""roundName"": """ & lClassName & " - " & RoundName(pRoundCd, pRoundNum) & """," & vbCrLf)
+        lSB.Append("  ""roundName"": " & CJson.Serialize(lClassName & " - " & RoundName(pRoundCd, pRoundNum)) & "," & vbCrLf)
         lSB.Append("  ""raceType"": """ & RaceTypeName(lRaceType) & """," & vbCrLf)
         lSB.Append("  ""footer1"": ""Printed by " & pPrintedBy & """," & vbCrLf)
         lSB.Append("  ""footer2"": """ & Now.ToString & """," & vbCrLf)
@@ -711,8 +721,8 @@ Public Class CLivePublish
         For lRowIdx As Integer = 0 To lData.Rows.Count - 1
             Dim text As String = "    {"
             text &= "  ""position"": " & lData.Rows(lRowIdx).Item("Pos").ToString & ","
-            text &= " ""name"": """ & DriverName(lData.Rows(lRowIdx)) & ""","
-            text &= " ""team"": """ & lData.Rows(lRowIdx).Item("Team").ToString & ""","
+            text &= " ""name"": " & CJson.Serialize(DriverName(lData.Rows(lRowIdx))) & ","
+            text &= " ""team"": " & CJson.Serialize(lData.Rows(lRowIdx).Item("Team").ToString) & ","
             Select Case lRaceType
                 Case CRaceClass.RaceType.BestLap
                     If Not lData.Rows(lRowIdx).Item("Best Lap").ToString = "" Then
@@ -784,8 +794,8 @@ Public Class CLivePublish
 
         Dim lSB As New Text.StringBuilder()
         lSB.Append("{" & vbCrLf)
-        lSB.Append("  ""eventName"": """ & _event.EventName & """," & vbCrLf)
-        lSB.Append("  ""className"": """ & lClassName & """," & vbCrLf)
+        lSB.Append("  ""eventName"": " & CJson.Serialize(_event.EventName) & "," & vbCrLf)
+        lSB.Append("  ""className"": " & CJson.Serialize(lClassName) & "," & vbCrLf)
         lSB.Append("  ""raceType"": """ & RaceTypeName(lRaceType) & """," & vbCrLf)
         lSB.Append("  ""footer1"": ""Printed by " & pPrintedBy & """," & vbCrLf)
         lSB.Append("  ""footer2"": """ & Now.ToString & """," & vbCrLf)
@@ -841,8 +851,8 @@ Public Class CLivePublish
         For lRowIdx As Integer = 0 To lData.Rows.Count - 1
             Dim text As String = "    {"
             text &= " ""position"": " & lData.Rows(lRowIdx).Item("Pos").ToString & ","
-            text &= " ""name"": """ & DriverName(lData.Rows(lRowIdx)) & ""","
-            text &= " ""team"": """ & lData.Rows(lRowIdx).Item("Team").ToString & ""","
+            text &= " ""name"": " & CJson.Serialize(DriverName(lData.Rows(lRowIdx))) & ","
+            text &= " ""team"": " & CJson.Serialize(lData.Rows(lRowIdx).Item("Team").ToString) & ","
             ' The total column name carries the valid-round count; with lRoundValid 2 it reads
             ' "Total2".
             If Not lData.Rows(lRowIdx).Item("Total" & lRoundValid.ToString()).ToString = "" Then
@@ -884,8 +894,8 @@ Public Class CLivePublish
 
         Dim lSB As New Text.StringBuilder()
         lSB.Append("{" & vbCrLf)
-        lSB.Append("  ""eventName"": """ & _event.EventName & """," & vbCrLf)
-        lSB.Append("  ""className"": """ & lClassName & """," & vbCrLf)
+        lSB.Append("  ""eventName"": " & CJson.Serialize(_event.EventName) & "," & vbCrLf)
+        lSB.Append("  ""className"": " & CJson.Serialize(lClassName) & "," & vbCrLf)
         lSB.Append("  ""raceType"": """ & lRaceType & """," & vbCrLf)
         lSB.Append("  ""roundCount"":" & lRoundCount.ToString() & "," & vbCrLf)
         lSB.Append("  ""roundValid"":" & lRoundValid.ToString() & "," & vbCrLf)

@@ -18,9 +18,9 @@ Public Class CLiveRace
   End Sub
 
   ''' <summary>
-  ''' Event-level files go first with class code "0", then every file under every subfolder.
-  ''' Event-level failures only show a message and the loop goes on, but the first failed heat
-  ''' file stops the loop and returns False.
+  ''' Event-level files go first with class code "0", then the files of every subfolder, each
+  ''' under its own folder's name. Event-level failures only show a message and the loop goes on,
+  ''' but a missing event folder or the first failed heat file shows one and returns False.
   ''' </summary>
   Public Function SendRaceResult(pEventID As String) As Boolean
     Dim result As String = ""
@@ -32,13 +32,17 @@ Public Class CLiveRace
     SendResultFile(pEventID, eventDir, "0", "heatArr_QF.json")
     SendResultFile(pEventID, eventDir, "0", "heatArr_Final.json")
     ' ヒートディレクトリ一覧
+    If Not Directory.Exists(eventDir) Then
+      MsgBox("Upload False", vbOKOnly)
+      Return False
+    End If
     Dim heatDirs As String() = Directory.GetDirectories(eventDir, "*", SearchOption.AllDirectories)
     For heatDirCnt = 0 To heatDirs.Count - 1 Step 1
       Dim dirName As String() = heatDirs(heatDirCnt).Split("\"c)
       ' The heat name is the last path segment, i.e. the folder's own name.
       Dim heatName As String = dirName(dirName.Count - 1)
       ' 送るファイル一覧
-      Dim sendFiles As String() = Directory.GetFiles(heatDirs(heatDirCnt), "*", SearchOption.AllDirectories)
+      Dim sendFiles As String() = Directory.GetFiles(heatDirs(heatDirCnt), "*", SearchOption.TopDirectoryOnly)
       For sendFileCnt = 0 To sendFiles.Count - 1 Step 1
         If GetCsvFileToStr(sendFiles(sendFileCnt), result) Then
           ' The folder name fills the class code parameter and the file name fills the heat name
@@ -92,7 +96,7 @@ Public Class CLiveRace
     Dim uri As String = ServerName & "/live/reciveResult.php"
     Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
     Dim keyString As String = "YOUR_API_KEY"
-    Dim sendData As String = "key=" & keyString & "&sid=" & pSid & "&eventCD=" & pEventCD & "&classCD=" & pClassCD & "&heatName=" & pHeatName & "&resultBody=" & pResultBody
+    Dim sendData As String = "key=" & keyString & "&sid=" & WebUtility.UrlEncode(pSid) & "&eventCD=" & WebUtility.UrlEncode(pEventCD) & "&classCD=" & WebUtility.UrlEncode(pClassCD) & "&heatName=" & WebUtility.UrlEncode(pHeatName) & "&resultBody=" & WebUtility.UrlEncode(pResultBody)
 
     Dim wc As New System.Net.WebClient
     wc.Encoding = enc

@@ -20,8 +20,8 @@ Public Class CNetEntry
     Dim node As Uri = New Uri(url)
     Dim enc As System.Text.Encoding = System.Text.Encoding.GetEncoding("utf-8")
     Dim keyString As String = "YOUR_API_KEY"
-    ' firstDate is written with DateTime.ToString, so its format follows the current culture.
-    Dim sendData As String = "key=" & keyString & "&sId=" & mSID & "&eventId=" & pEventInfo.eventId.ToString & "&eventName=" & pEventInfo.eventName + "&firstDate=" + pEventInfo.firstDate.ToString + "&eventDates=" & pEventInfo.eventDates.ToString
+    ' firstDate is written as yyyy/MM/dd whatever the current culture.
+    Dim sendData As String = "key=" & keyString & "&sId=" & WebUtility.UrlEncode(mSID) & "&eventId=" & pEventInfo.eventId.ToString & "&eventName=" & WebUtility.UrlEncode(pEventInfo.eventName) + "&firstDate=" + pEventInfo.firstDate.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) + "&eventDates=" & pEventInfo.eventDates.ToString
     Dim wc As New WebClient
     wc.Encoding = enc
     wc.Headers.Add(HttpRequestHeader.ContentType, "application/x-www-form-urlencoded")

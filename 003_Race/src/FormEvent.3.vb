@@ -169,6 +169,17 @@ Partial Public Class FormEvent
 
             FormMain.mEvent.FillEntriesByNameOrder(dtd, CInt(dtc.Rows(k1)("id")))
 
+            ' A class header with no room for a driver under it starts the next column or page.
+            If DriverListLineNo >= LineLimit Then
+                DriverListLineNo = 0
+                DriverListColNo += 1
+                If DriverListColNo > ColLimit - 1 Then
+                    DriverListColNo = 0
+                    DriverListI = k1
+                    e.HasMorePages = True
+                    Exit Sub
+                End If
+            End If
             ' Drawn 8 units above the body line so the larger header font lines up with the rows.
             ' The number in brackets is the count of entries in the class.
             e.Graphics.DrawString("Class " & DriverListRaceNum.ToString & "   " & dtc.Rows(k1)("class_name").ToString & "  (" & dtd.Rows.Count.ToString & ")", PrtFontHeader2, Brushes.Black, TableLeftMargin + DriverListColNo * ColPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height) - 8)
@@ -361,7 +372,7 @@ Partial Public Class FormEvent
         Dim mJsonText As String = ""
 
         mJsonText &= "{" & vbCrLf
-        mJsonText &= "  ""eventName"": """ & FormMain.mEvent.EventName & """," & vbCrLf
+        mJsonText &= "  ""eventName"": " & CJson.Serialize(FormMain.mEvent.EventName) & "," & vbCrLf
         mJsonText &= "  ""roundName"": ""Controle Practice""," & vbCrLf
         mJsonText &= "  ""footer1"": ""Printed by " & FormMain.Text & """," & vbCrLf
         mJsonText &= "  ""footer2"": """ & Now.ToString() & """," & vbCrLf
@@ -388,7 +399,7 @@ Partial Public Class FormEvent
 
                 mJsonText &= "    {" & vbCrLf
                 mJsonText &= "      ""raceNumber"": " & DriverListRaceNum.ToString & "," & vbCrLf
-                mJsonText &= "      ""className"": """ & dtc.Rows(k1)("class_name").ToString & """," & vbCrLf
+                mJsonText &= "      ""className"": " & CJson.Serialize(dtc.Rows(k1)("class_name").ToString) & "," & vbCrLf
                 mJsonText &= "      ""heatName"": """ & dtg.Rows(k2)("cp_heat").ToString & """," & vbCrLf
 
                 mJsonText &= "      ""drivers"": [" & vbCrLf
@@ -398,8 +409,8 @@ Partial Public Class FormEvent
                     ' carNumber is written without quotes, so the column must hold a number for
                     ' the file to parse as JSON.
                     mJsonText &= """carNumber"": " & dt.Rows(k3)("cp_car_no").ToString & ","
-                    mJsonText &= """name"": """ & dt.Rows(k3)("driver_name").ToString & ""","
-                    mJsonText &= """team"": """ & dt.Rows(k3)("driver_team").ToString & ""","
+                    mJsonText &= """name"": " & CJson.Serialize(dt.Rows(k3)("driver_name").ToString) & ","
+                    mJsonText &= """team"": " & CJson.Serialize(dt.Rows(k3)("driver_team").ToString) & ","
                     mJsonText &= """id"": """ & dt.Rows(k3)("tp_no").ToString & """"
                     mJsonText &= " }," & vbCrLf
                 Next
@@ -412,9 +423,9 @@ Partial Public Class FormEvent
                 mJsonText &= "    }," & vbCrLf
             Next
         Next
-        ' Same trimming for the comma after the last race object; at least one heat must have been
-        ' written across all classes.
-        mJsonText = mJsonText.Substring(0, mJsonText.Length - 3) & vbCrLf  '最終行のコンマ除去
+        ' Same trimming for the comma after the last race object, when a heat was written; with none
+        ' the "race" array stays empty.
+        If DriverListRaceNum > 0 Then mJsonText = mJsonText.Substring(0, mJsonText.Length - 3) & vbCrLf  '最終行のコンマ除去
 
         mJsonText &= "  ]" & vbCrLf
         mJsonText &= "}" & vbCrLf
@@ -437,7 +448,7 @@ Partial Public Class FormEvent
         Dim mJsonText As String = ""
 
         mJsonText &= "{" & vbCrLf
-        mJsonText &= "  ""eventName"": """ & FormMain.mEvent.EventName & """," & vbCrLf
+        mJsonText &= "  ""eventName"": " & CJson.Serialize(FormMain.mEvent.EventName) & "," & vbCrLf
         mJsonText &= "  ""roundName"": ""Qualify""," & vbCrLf
         mJsonText &= "  ""footer1"": ""Printed by " & FormMain.Text & """," & vbCrLf
         mJsonText &= "  ""footer2"": """ & Now.ToString() & """," & vbCrLf
@@ -462,7 +473,7 @@ Partial Public Class FormEvent
 
                 mJsonText &= "    {" & vbCrLf
                 mJsonText &= "      ""raceNumber"": " & DriverListRaceNum.ToString & "," & vbCrLf
-                mJsonText &= "      ""className"": """ & dtc.Rows(k1)("class_name").ToString & """," & vbCrLf
+                mJsonText &= "      ""className"": " & CJson.Serialize(dtc.Rows(k1)("class_name").ToString) & "," & vbCrLf
                 mJsonText &= "      ""heatName"": """ & dtg.Rows(k2)("qf_heat").ToString & """," & vbCrLf
 
                 mJsonText &= "      ""drivers"": [" & vbCrLf
@@ -470,8 +481,8 @@ Partial Public Class FormEvent
 
                     mJsonText &= "        { "
                     mJsonText &= """carNumber"": " & dt.Rows(k3)("qf_car_no").ToString & ","
-                    mJsonText &= """name"": """ & dt.Rows(k3)("driver_name").ToString & ""","
-                    mJsonText &= """team"": """ & dt.Rows(k3)("driver_team").ToString & ""","
+                    mJsonText &= """name"": " & CJson.Serialize(dt.Rows(k3)("driver_name").ToString) & ","
+                    mJsonText &= """team"": " & CJson.Serialize(dt.Rows(k3)("driver_team").ToString) & ","
                     mJsonText &= """id"": """ & dt.Rows(k3)("tp_no").ToString & """"
                     mJsonText &= " }," & vbCrLf
                 Next
@@ -483,8 +494,8 @@ Partial Public Class FormEvent
                 mJsonText &= "    }," & vbCrLf
             Next
         Next
-        ' Removes the comma after the last race; needs at least one heat overall.
-        mJsonText = mJsonText.Substring(0, mJsonText.Length - 3) & vbCrLf  '最終行のコンマ除去
+        ' Removes the comma after the last race, when a heat was written.
+        If DriverListRaceNum > 0 Then mJsonText = mJsonText.Substring(0, mJsonText.Length - 3) & vbCrLf  '最終行のコンマ除去
 
         mJsonText &= "  ]" & vbCrLf
         mJsonText &= "}" & vbCrLf
@@ -504,7 +515,7 @@ Partial Public Class FormEvent
         Dim mJsonText As String = ""
 
         mJsonText &= "{" & vbCrLf
-        mJsonText &= "  ""eventName"": """ & FormMain.mEvent.EventName & """," & vbCrLf
+        mJsonText &= "  ""eventName"": " & CJson.Serialize(FormMain.mEvent.EventName) & "," & vbCrLf
         mJsonText &= "  ""roundName"": ""Final""," & vbCrLf
         mJsonText &= "  ""footer1"": ""Printed by " & FormMain.Text & """," & vbCrLf
         mJsonText &= "  ""footer2"": """ & Now.ToString() & """," & vbCrLf
@@ -531,7 +542,7 @@ Partial Public Class FormEvent
 
                 mJsonText &= "    {" & vbCrLf
                 mJsonText &= "      ""raceNumber"": " & DriverListRaceNum.ToString & "," & vbCrLf
-                mJsonText &= "      ""className"": """ & dtc.Rows(k1)("class_name").ToString & """," & vbCrLf
+                mJsonText &= "      ""className"": " & CJson.Serialize(dtc.Rows(k1)("class_name").ToString) & "," & vbCrLf
                 mJsonText &= "      ""heatName"": """ & dtg.Rows(k2)("final_heat").ToString & """," & vbCrLf
 
                 mJsonText &= "      ""drivers"": [" & vbCrLf
@@ -539,8 +550,8 @@ Partial Public Class FormEvent
 
                     mJsonText &= "        { "
                     mJsonText &= """carNumber"": " & dt.Rows(k3)("final_car_no").ToString & ","
-                    mJsonText &= """name"": """ & dt.Rows(k3)("driver_name").ToString & ""","
-                    mJsonText &= """team"": """ & dt.Rows(k3)("driver_team").ToString & ""","
+                    mJsonText &= """name"": " & CJson.Serialize(dt.Rows(k3)("driver_name").ToString) & ","
+                    mJsonText &= """team"": " & CJson.Serialize(dt.Rows(k3)("driver_team").ToString) & ","
                     mJsonText &= """id"": """ & dt.Rows(k3)("tp_no").ToString & """"
                     mJsonText &= " }," & vbCrLf
                 Next
@@ -551,8 +562,8 @@ Partial Public Class FormEvent
                 mJsonText &= "    }," & vbCrLf
             Next
         Next
-        ' Removes the comma after the last race; needs at least one heat overall.
-        mJsonText = mJsonText.Substring(0, mJsonText.Length - 3) & vbCrLf  '最終行のコンマ除去
+        ' Removes the comma after the last race, when a heat was written.
+        If DriverListRaceNum > 0 Then mJsonText = mJsonText.Substring(0, mJsonText.Length - 3) & vbCrLf  '最終行のコンマ除去
 
         mJsonText &= "  ]" & vbCrLf
         mJsonText &= "}" & vbCrLf

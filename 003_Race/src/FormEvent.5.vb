@@ -149,11 +149,10 @@ Partial Public Class FormEvent
         If FormMain.mEvent.EventID = 0 Then Return
         If MessageBox.Show("イベントを削除しますか？", "", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
             FormMain.mEvent.Delete()
+            UpdateEventDisp()
+            TextBoxFirstDay.Text = ""
+            ComboBoxFinalRaceCount.SelectedIndex = 0
         End If
-        ' These lines run whether or not the delete was confirmed.
-        UpdateEventDisp()
-        TextBoxFirstDay.Text = ""
-        ComboBoxFinalRaceCount.SelectedIndex = 0
 
     End Sub
 

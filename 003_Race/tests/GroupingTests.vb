@@ -135,12 +135,13 @@ Public Class GroupingTests
 
     <Fact>
     Public Sub FinalGroupingFillsMainAWithItsSizeThenMainBAndC()
-        Dim vEvent As CEvent = NewEvent(20)
+        Dim vEvent As CEvent = NewEvent(20, 1)
         Grouping.SetOrderType(2, CRaceClass.GridOrder.Input)
         Grouping.GroupingFinal()
 
-        Assert.Equal({"10", "8", "2"}, Values("SELECT COUNT(*) FROM entries GROUP BY final_heat ORDER BY final_heat"))
-        Assert.Equal({"3"}, Values("SELECT final_heat_count FROM classes"))
+        Assert.Equal({"10", "8", "2"}, Values("SELECT COUNT(*) FROM entries WHERE class_id = 1 GROUP BY final_heat ORDER BY final_heat"))
+        ' A class whose entries all fit in Main A has that one main.
+        Assert.Equal({"3", "1"}, Values("SELECT final_heat_count FROM classes ORDER BY id"))
         vEvent.UpdateFinalDriverList(1, 1)
         Dim vRows As String() = GridRows(vEvent.DataTableFinalDriverList, "final")
         Assert.Equal({"Main A/1/D1", "Main A/10/D10", "Main B/1/D11", "Main C/2/D20"}, {vRows(0), vRows(9), vRows(10), vRows(19)})

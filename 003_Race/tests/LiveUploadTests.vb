@@ -60,8 +60,8 @@ Public Class LiveUploadTests
     <Fact>
     Public Sub SendRaceResultUploadsTheEventFilesUnderTheEventAndShowsUploadFinish()
         Dim vFiles As New Dictionary(Of String, String) From {
-            {"eventInfo.txt", "#Event Info File" & vbTab & "v1" & vbCrLf & "Spring Cup" & vbCrLf & "2024" & vbTab & "05" & vbTab & "03" & vbTab & "2"},
-            {"classInfo.txt", "#Class Info File" & vbTab & "v" & vbCrLf & "ツーリング" & vbTab & "1" & vbCrLf & "GT" & vbTab & "2" & vbCrLf},
+            {"eventInfo.txt", "#Event Info File" & vbTab & "v1" & vbCrLf & "Spring & Summer Cup" & vbCrLf & "2024" & vbTab & "05" & vbTab & "03" & vbTab & "2"},
+            {"classInfo.txt", "#Class Info File" & vbTab & "v" & vbCrLf & "ツーリング" & vbTab & "1" & vbCrLf & "GT+ 100%" & vbTab & "2" & vbCrLf},
             {"heatArr_CP.json", "{" & vbCrLf & "  ""eventName"": ""Spring Cup""," & vbCrLf & "  ""roundName"": ""Control Practice""" & vbCrLf & "}" & vbCrLf & vbCrLf}}
         WriteEventFiles("0901", vFiles)
         Dim vMessages As List(Of String) = Nothing
@@ -72,6 +72,12 @@ Public Class LiveUploadTests
         For Each vFile In vFiles
             Assert.Equal(vFile.Value, Kept("live", "0901", "0", vFile.Key))
         Next
+        ' An event with no folder fails.
+        Assert.False(WithMessages(Function() New Race.CLiveRace().SendRaceResult("0999"), vMessages))
+        Assert.Equal({"Upload False"}, vMessages)
+        ' An event with no folder fails.
+        Assert.False(WithMessages(Function() New Race.CLiveRace().SendRaceResult("0999"), vMessages))
+        Assert.Equal({"Upload False"}, vMessages)
     End Sub
 
     <Fact>
@@ -102,13 +108,13 @@ Public Class LiveUploadTests
 
     <Fact>
     Public Sub UploadEventInfoKeepsTheEventAtTheEntryServer()
-        Dim vEvent As New Race.CNetEntryEventInfo With {.eventId = 1, .eventName = "test event name", .firstDate = DateTime.Parse("2017/04/07"), .eventDates = 1}
+        Dim vEvent As New Race.CNetEntryEventInfo With {.eventId = 1, .eventName = "Spring & Summer Cup", .firstDate = New Date(2017, 4, 7), .eventDates = 1}
 
         Assert.True(New Race.CNetEntry().UploadEventInfo(vEvent))
 
         Dim vKept As String = Kept("entry", "1.txt")
-        Assert.Contains("eventName=test event name" & vbLf, vKept)
-        Assert.Contains("firstDate=" & vEvent.firstDate.ToString() & vbLf, vKept)
+        Assert.Contains("eventName=Spring & Summer Cup" & vbLf, vKept)
+        Assert.Contains("firstDate=2017/04/07" & vbLf, vKept)
         Assert.Contains("eventDates=1" & vbLf, vKept)
     End Sub
 

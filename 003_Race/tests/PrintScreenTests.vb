@@ -236,6 +236,15 @@ Public Class PrintScreenTests
         Assert.Equal(2, vPages.Count)
     End Sub
 
+    <Fact>
+    Public Sub DriverListStartsAClassWithNoRoomUnderItsHeadingInTheNextColumn()
+        GroupedEvent({54, 3})
+        Dim vPages = Printed(Sub() Click(EventForm(), "ButtonDriverPrint_Click"))
+
+        Dim vDrivers As String() = Names(54).Select(Function(n) n & " " & TpNo(1, CInt(n.Substring(1)))).ToArray()
+        Assert.Equal({Lines({mName, "Drivers", "Class 1 Class A (54)"}, vDrivers), Lines({"Class 2 Class B (3)", "D1 2001", "D2 2002", "D3 2003"})}, vPages.Single())
+    End Sub
+
     ''' <summary>Nine heats of ten: four fill a column (a fifth would pass its 54 lines), two columns a page.</summary>
     <Theory>
     <InlineData("ButtonCPPrint_Click", "Control Practice Heat Arrangements")>

@@ -90,7 +90,7 @@ Public Class UploadScreenTests
         Dim vKept As String = Kept("entry", "1.txt")
         Assert.Contains("eventId=1" & vbLf, vKept)
         Assert.Contains("eventName=test event name" & vbLf, vKept)
-        Assert.Contains("firstDate=" & DateTime.Parse("2017/04/07").ToString() & vbLf, vKept)
+        Assert.Contains("firstDate=2017/04/07" & vbLf, vKept)
     End Sub
 
     <Fact>

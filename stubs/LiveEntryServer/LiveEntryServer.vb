@@ -79,18 +79,12 @@ Public Class LiveEntryServer
         Return "Not Found"
     End Function
 
-    ' The callers send values as they are, not URL-encoded; resultBody comes last and keeps
-    ' everything after its name.
+    ' The callers send URL-encoded form fields.
     Private Function ParseForm(pBody As String) As Dictionary(Of String, String)
         Dim vForm As New Dictionary(Of String, String)
-        Dim vAt As Integer = pBody.IndexOf("&resultBody=")
-        If vAt >= 0 Then
-            vForm("resultBody") = pBody.Substring(vAt + "&resultBody=".Length)
-            pBody = pBody.Substring(0, vAt)
-        End If
         For Each vPair As String In pBody.Split("&"c)
             Dim vEq As Integer = vPair.IndexOf("="c)
-            If vEq > 0 Then vForm(vPair.Substring(0, vEq)) = vPair.Substring(vEq + 1)
+            If vEq > 0 Then vForm(WebUtility.UrlDecode(vPair.Substring(0, vEq))) = WebUtility.UrlDecode(vPair.Substring(vEq + 1))
         Next
         Return vForm
     End Function

@@ -30,7 +30,7 @@ Partial Public Class FormMain
     Public Class CRunInfo
         Public Property Pos As String
         Public Property Name As String
-        Public Property Name_add As String
+        Public Property Team As String
         Public Property Lap As Integer
         Public Property RaceTime As String
         Public Property FirstLapTime As Double

@@ -45,9 +45,9 @@ Partial Public Class FormMain
     Private Sub WriteBoard(pPos As Integer, pRunInfo As CRunInfo)
         Select Case pPos
             Case 0
-                LabelNo1.Text = pRunInfo.Pos.ToString
+                LabelNo1.Text = pRunInfo.Pos
                 LabelName1.Text = pRunInfo.Name
-                LabelTeam1.Text = pRunInfo.Name_add
+                LabelTeam1.Text = pRunInfo.Team
                 ' A lap count of 12 is shown as "12L".
                 LabelLap1.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime1.Text = pRunInfo.RaceTime
@@ -55,170 +55,170 @@ Partial Public Class FormMain
                 ' "83.400". The decimal separator follows the current culture.
                 LabelBestLap1.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 1
-                LabelNo2.Text = pRunInfo.Pos.ToString
+                LabelNo2.Text = pRunInfo.Pos
                 LabelName2.Text = pRunInfo.Name
-                LabelTeam2.Text = pRunInfo.Name_add
+                LabelTeam2.Text = pRunInfo.Team
                 LabelLap2.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime2.Text = pRunInfo.RaceTime
                 LabelBestLap2.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 2
-                LabelNo3.Text = pRunInfo.Pos.ToString
+                LabelNo3.Text = pRunInfo.Pos
                 LabelName3.Text = pRunInfo.Name
-                LabelTeam3.Text = pRunInfo.Name_add
+                LabelTeam3.Text = pRunInfo.Team
                 LabelLap3.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime3.Text = pRunInfo.RaceTime
                 LabelBestLap3.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 3
-                LabelNo4.Text = pRunInfo.Pos.ToString
+                LabelNo4.Text = pRunInfo.Pos
                 LabelName4.Text = pRunInfo.Name
-                LabelTeam4.Text = pRunInfo.Name_add
+                LabelTeam4.Text = pRunInfo.Team
                 LabelLap4.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime4.Text = pRunInfo.RaceTime
                 LabelBestLap4.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 4
-                LabelNo5.Text = pRunInfo.Pos.ToString
+                LabelNo5.Text = pRunInfo.Pos
                 LabelName5.Text = pRunInfo.Name
-                LabelTeam5.Text = pRunInfo.Name_add
+                LabelTeam5.Text = pRunInfo.Team
                 LabelLap5.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime5.Text = pRunInfo.RaceTime
                 LabelBestLap5.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 5
-                LabelNo6.Text = pRunInfo.Pos.ToString
+                LabelNo6.Text = pRunInfo.Pos
                 LabelName6.Text = pRunInfo.Name
-                LabelTeam6.Text = pRunInfo.Name_add
+                LabelTeam6.Text = pRunInfo.Team
                 LabelLap6.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime6.Text = pRunInfo.RaceTime
                 LabelBestLap6.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 6
-                LabelNo7.Text = pRunInfo.Pos.ToString
+                LabelNo7.Text = pRunInfo.Pos
                 LabelName7.Text = pRunInfo.Name
-                LabelTeam7.Text = pRunInfo.Name_add
+                LabelTeam7.Text = pRunInfo.Team
                 LabelLap7.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime7.Text = pRunInfo.RaceTime
                 LabelBestLap7.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 7
-                LabelNo8.Text = pRunInfo.Pos.ToString
+                LabelNo8.Text = pRunInfo.Pos
                 LabelName8.Text = pRunInfo.Name
-                LabelTeam8.Text = pRunInfo.Name_add
+                LabelTeam8.Text = pRunInfo.Team
                 LabelLap8.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime8.Text = pRunInfo.RaceTime
                 LabelBestLap8.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 8
-                LabelNo9.Text = pRunInfo.Pos.ToString
+                LabelNo9.Text = pRunInfo.Pos
                 LabelName9.Text = pRunInfo.Name
-                LabelTeam9.Text = pRunInfo.Name_add
+                LabelTeam9.Text = pRunInfo.Team
                 LabelLap9.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime9.Text = pRunInfo.RaceTime
                 LabelBestLap9.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 9
-                LabelNo10.Text = pRunInfo.Pos.ToString
+                LabelNo10.Text = pRunInfo.Pos
                 LabelName10.Text = pRunInfo.Name
-                LabelTeam10.Text = pRunInfo.Name_add
+                LabelTeam10.Text = pRunInfo.Team
                 LabelLap10.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime10.Text = pRunInfo.RaceTime
                 LabelBestLap10.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 10
-                LabelNo11.Text = pRunInfo.Pos.ToString
+                LabelNo11.Text = pRunInfo.Pos
                 LabelName11.Text = pRunInfo.Name
-                LabelTeam11.Text = pRunInfo.Name_add
+                LabelTeam11.Text = pRunInfo.Team
                 LabelLap11.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime11.Text = pRunInfo.RaceTime
                 LabelBestLap11.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 11
-                LabelNo12.Text = pRunInfo.Pos.ToString
+                LabelNo12.Text = pRunInfo.Pos
                 LabelName12.Text = pRunInfo.Name
-                LabelTeam12.Text = pRunInfo.Name_add
+                LabelTeam12.Text = pRunInfo.Team
                 LabelLap12.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime12.Text = pRunInfo.RaceTime
                 LabelBestLap12.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 12
-                LabelNo13.Text = pRunInfo.Pos.ToString
+                LabelNo13.Text = pRunInfo.Pos
                 LabelName13.Text = pRunInfo.Name
-                LabelTeam13.Text = pRunInfo.Name_add
+                LabelTeam13.Text = pRunInfo.Team
                 LabelLap13.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime13.Text = pRunInfo.RaceTime
                 LabelBestLap13.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 13
-                LabelNo14.Text = pRunInfo.Pos.ToString
+                LabelNo14.Text = pRunInfo.Pos
                 LabelName14.Text = pRunInfo.Name
-                LabelTeam14.Text = pRunInfo.Name_add
+                LabelTeam14.Text = pRunInfo.Team
                 LabelLap14.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime14.Text = pRunInfo.RaceTime
                 LabelBestLap14.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 14
-                LabelNo15.Text = pRunInfo.Pos.ToString
+                LabelNo15.Text = pRunInfo.Pos
                 LabelName15.Text = pRunInfo.Name
-                LabelTeam15.Text = pRunInfo.Name_add
+                LabelTeam15.Text = pRunInfo.Team
                 LabelLap15.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime15.Text = pRunInfo.RaceTime
                 LabelBestLap15.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 15
-                LabelNo16.Text = pRunInfo.Pos.ToString
+                LabelNo16.Text = pRunInfo.Pos
                 LabelName16.Text = pRunInfo.Name
-                LabelTeam16.Text = pRunInfo.Name_add
+                LabelTeam16.Text = pRunInfo.Team
                 LabelLap16.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime16.Text = pRunInfo.RaceTime
                 LabelBestLap16.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 16
-                LabelNo17.Text = pRunInfo.Pos.ToString
+                LabelNo17.Text = pRunInfo.Pos
                 LabelName17.Text = pRunInfo.Name
-                LabelTeam17.Text = pRunInfo.Name_add
+                LabelTeam17.Text = pRunInfo.Team
                 LabelLap17.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime17.Text = pRunInfo.RaceTime
                 LabelBestLap17.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 17
-                LabelNo18.Text = pRunInfo.Pos.ToString
+                LabelNo18.Text = pRunInfo.Pos
                 LabelName18.Text = pRunInfo.Name
-                LabelTeam18.Text = pRunInfo.Name_add
+                LabelTeam18.Text = pRunInfo.Team
                 LabelLap18.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime18.Text = pRunInfo.RaceTime
                 LabelBestLap18.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 18
-                LabelNo19.Text = pRunInfo.Pos.ToString
+                LabelNo19.Text = pRunInfo.Pos
                 LabelName19.Text = pRunInfo.Name
-                LabelTeam19.Text = pRunInfo.Name_add
+                LabelTeam19.Text = pRunInfo.Team
                 LabelLap19.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime19.Text = pRunInfo.RaceTime
                 LabelBestLap19.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 19
-                LabelNo20.Text = pRunInfo.Pos.ToString
+                LabelNo20.Text = pRunInfo.Pos
                 LabelName20.Text = pRunInfo.Name
-                LabelTeam20.Text = pRunInfo.Name_add
+                LabelTeam20.Text = pRunInfo.Team
                 LabelLap20.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime20.Text = pRunInfo.RaceTime
                 LabelBestLap20.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 20
-                LabelNo21.Text = pRunInfo.Pos.ToString
+                LabelNo21.Text = pRunInfo.Pos
                 LabelName21.Text = pRunInfo.Name
-                LabelTeam21.Text = pRunInfo.Name_add
+                LabelTeam21.Text = pRunInfo.Team
                 LabelLap21.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime21.Text = pRunInfo.RaceTime
                 LabelBestLap21.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 21
-                LabelNo22.Text = pRunInfo.Pos.ToString
+                LabelNo22.Text = pRunInfo.Pos
                 LabelName22.Text = pRunInfo.Name
-                LabelTeam22.Text = pRunInfo.Name_add
+                LabelTeam22.Text = pRunInfo.Team
                 LabelLap22.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime22.Text = pRunInfo.RaceTime
                 LabelBestLap22.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 22
-                LabelNo23.Text = pRunInfo.Pos.ToString
+                LabelNo23.Text = pRunInfo.Pos
                 LabelName23.Text = pRunInfo.Name
-                LabelTeam23.Text = pRunInfo.Name_add
+                LabelTeam23.Text = pRunInfo.Team
                 LabelLap23.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime23.Text = pRunInfo.RaceTime
                 LabelBestLap23.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 23
-                LabelNo24.Text = pRunInfo.Pos.ToString
+                LabelNo24.Text = pRunInfo.Pos
                 LabelName24.Text = pRunInfo.Name
-                LabelTeam24.Text = pRunInfo.Name_add
+                LabelTeam24.Text = pRunInfo.Team
                 LabelLap24.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime24.Text = pRunInfo.RaceTime
                 LabelBestLap24.Text = pRunInfo.FirstLapTime.ToString("0.000")
             Case 24
-                LabelNo25.Text = pRunInfo.Pos.ToString
+                LabelNo25.Text = pRunInfo.Pos
                 LabelName25.Text = pRunInfo.Name
-                LabelTeam25.Text = pRunInfo.Name_add
+                LabelTeam25.Text = pRunInfo.Team
                 LabelLap25.Text = pRunInfo.Lap.ToString & "L"
                 LabelRaceTime25.Text = pRunInfo.RaceTime
                 LabelBestLap25.Text = pRunInfo.FirstLapTime.ToString("0.000")
@@ -483,7 +483,7 @@ Partial Public Class FormMain
                             ' are shown without being reformatted.
                             tempInfo.Pos = temp(0)
                             tempInfo.Name = temp(1)
-                            tempInfo.Name_add = temp(2)
+                            tempInfo.Team = temp(2)
                             ' CInt and CDbl parse using the current culture. A non-numeric value
                             ' throws, which ends the whole read. Rows added before that line stay
                             ' in RunInfos, and the rest of the file is not read.

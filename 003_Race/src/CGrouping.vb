@@ -38,12 +38,12 @@ Public Class CGrouping
             ' entry order and is recorded.
             Select Case lGridOrder
                 Case CRaceClass.GridOrder.Input
-                    SetOrderInput(0, lclass_id)
+                    SetOrderInput(CDecoder_Base.RoundCdType.rcCP, lclass_id)
                 Case CRaceClass.GridOrder.Random
-                    SetOrderRnd(0, lclass_id)
+                    SetOrderRnd(CDecoder_Base.RoundCdType.rcCP, lclass_id)
                 Case Else
                     RecordFallback(lClassesTable.Rows(lcr), lGridOrder, "CPの組み分け設定が未対応")
-                    SetOrderInput(0, lclass_id)
+                    SetOrderInput(CDecoder_Base.RoundCdType.rcCP, lclass_id)
             End Select
 
             'CP heatの組み分け
@@ -119,27 +119,27 @@ Public Class CGrouping
 
             Select Case lGridOrder
                 Case CRaceClass.GridOrder.Input
-                    SetOrderInput(1, lclass_id)
+                    SetOrderInput(CDecoder_Base.RoundCdType.rcQF, lclass_id)
                 Case CRaceClass.GridOrder.Random
-                    SetOrderRnd(1, lclass_id)
+                    SetOrderRnd(CDecoder_Base.RoundCdType.rcQF, lclass_id)
                 Case CRaceClass.GridOrder.Untouched
                     ' Copying the grid needs at least one practice round.
                     If FormMain.mEvent.CPRaceCount = 0 Then
                         RecordFallback(lClassesTable.Rows(lcr), lGridOrder, "CPが無いためCPコピー不可")
-                        SetOrderInput(1, lclass_id)
+                        SetOrderInput(CDecoder_Base.RoundCdType.rcQF, lclass_id)
                         ' Switching to Input makes the heat step below compute heats instead of
                         ' copying them from a practice round that does not exist.
                         lGridOrder = CRaceClass.GridOrder.Input
                     Else
-                        SetOrderUntouched(1, lclass_id)
+                        SetOrderUntouched(CDecoder_Base.RoundCdType.rcQF, lclass_id)
                     End If
                 Case CRaceClass.GridOrder.BestLap
-                    SetOrderBestLap(1, lclass_id)
+                    SetOrderBestLap(CDecoder_Base.RoundCdType.rcQF, lclass_id)
                 Case CRaceClass.GridOrder.CBest3Lap
-                    SetOrderContBestLap(1, lclass_id)
+                    SetOrderContBestLap(CDecoder_Base.RoundCdType.rcQF, lclass_id)
                 Case Else
                     RecordFallback(lClassesTable.Rows(lcr), lGridOrder, "QFの組み分け設定が未対応")
-                    SetOrderInput(1, lclass_id)
+                    SetOrderInput(CDecoder_Base.RoundCdType.rcQF, lclass_id)
             End Select
 
             'QF heatの組み分け
@@ -218,25 +218,25 @@ Public Class CGrouping
         For lcr As Integer = 0 To lClassesTable.Rows.Count - 1
             Dim lclass_id As Integer = lClassesTable.Rows(lcr)("id")
             Dim lGridOrder As CRaceClass.GridOrder = lClassesTable.Rows(lcr)("final_grid_order")
-            Dim lErrorPointNum As Integer = lClassesTable.Rows(lcr)("qf_point_num")
+            Dim lQFPointNum As Integer = lClassesTable.Rows(lcr)("qf_point_num")
 
             ' The final grid setting decides how qualifying is re-sorted. An offset of 0 ranks
             ' from the qualifying round itself, not from practice.
             Select Case lGridOrder
                 Case CRaceClass.GridOrder.BestLap
-                    SetOrderBestLap(1, lclass_id, 0)
+                    SetOrderBestLap(CDecoder_Base.RoundCdType.rcQF, lclass_id, 0)
                 Case CRaceClass.GridOrder.CBest3Lap
-                    SetOrderContBestLap(1, lclass_id, 0)
+                    SetOrderContBestLap(CDecoder_Base.RoundCdType.rcQF, lclass_id, 0)
                 Case CRaceClass.GridOrder.GLap
-                    SetOrderCont2BestLap(1, lclass_id, 0)
+                    SetOrderCont2BestLap(CDecoder_Base.RoundCdType.rcQF, lclass_id, 0)
                 Case CRaceClass.GridOrder.LapAndTime
-                    SetOrderBestTime(1, lclass_id, 0)
+                    SetOrderBestTime(CDecoder_Base.RoundCdType.rcQF, lclass_id, 0)
                 Case CRaceClass.GridOrder.PointBestLap
-                    SetOrderPointBL(1, lclass_id, lErrorPointNum, 0)
+                    SetOrderPointBL(CDecoder_Base.RoundCdType.rcQF, lclass_id, lQFPointNum, 0)
                 Case CRaceClass.GridOrder.PointGLap
-                    SetOrderPointG(1, lclass_id, lErrorPointNum, 0)
+                    SetOrderPointG(CDecoder_Base.RoundCdType.rcQF, lclass_id, lQFPointNum, 0)
                 Case CRaceClass.GridOrder.PointLapAndTime
-                    SetOrderPointLapAndTime(1, lclass_id, lErrorPointNum, 0)
+                    SetOrderPointLapAndTime(CDecoder_Base.RoundCdType.rcQF, lclass_id, lQFPointNum, 0)
                 ' Input, Untouched and Random keep the current qualifying order. Heats are still
                 ' rebuilt below.
                 Case CRaceClass.GridOrder.Input
@@ -312,8 +312,7 @@ Public Class CGrouping
 
         If lEntriesTable.Rows.Count > 0 Then
             Dim lRowCount As Integer = lEntriesTable.Rows.Count
-            Dim lMaxHeat As Integer = pCarNoMax
-            Dim lHeatCount As Integer = Math.Ceiling(lRowCount / lMaxHeat)
+            Dim lHeatCount As Integer = Math.Ceiling(lRowCount / pCarNoMax)
 
             'DB更新
             FormMain.mEvent.UpdateClassHeatCount(pClassId, CDecoder_Base.RoundCdType.rcQF, lHeatCount)
@@ -365,32 +364,32 @@ Public Class CGrouping
         For lcr As Integer = 0 To lClassesTable.Rows.Count - 1
             Dim lclass_id As Integer = lClassesTable.Rows(lcr)("id")
             Dim lGridOrder As CRaceClass.GridOrder = lClassesTable.Rows(lcr)("final_grid_order")
-            Dim lErrorPointNum As Integer = lClassesTable.Rows(lcr)("qf_point_num")
+            Dim lQFPointNum As Integer = lClassesTable.Rows(lcr)("qf_point_num")
 
             Select Case lGridOrder
                 Case CRaceClass.GridOrder.Input
-                    SetOrderInput(2, lclass_id)
+                    SetOrderInput(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
                 Case CRaceClass.GridOrder.Random
-                    SetOrderRnd(2, lclass_id)
+                    SetOrderRnd(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
                 Case CRaceClass.GridOrder.Untouched
-                    SetOrderUntouched(2, lclass_id)
+                    SetOrderUntouched(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
                 Case CRaceClass.GridOrder.BestLap
-                    SetOrderBestLap(2, lclass_id)
+                    SetOrderBestLap(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
                 Case CRaceClass.GridOrder.CBest3Lap
-                    SetOrderContBestLap(2, lclass_id)
+                    SetOrderContBestLap(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
                 Case CRaceClass.GridOrder.GLap
-                    SetOrderCont2BestLap(2, lclass_id)
+                    SetOrderCont2BestLap(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
                 Case CRaceClass.GridOrder.PointGLap
-                    SetOrderPointG(2, lclass_id, lErrorPointNum)
+                    SetOrderPointG(CDecoder_Base.RoundCdType.rcFinal, lclass_id, lQFPointNum)
                 Case CRaceClass.GridOrder.PointBestLap
-                    SetOrderPointBL(2, lclass_id, lErrorPointNum)
+                    SetOrderPointBL(CDecoder_Base.RoundCdType.rcFinal, lclass_id, lQFPointNum)
                 Case CRaceClass.GridOrder.LapAndTime
-                    SetOrderBestTime(2, lclass_id)
+                    SetOrderBestTime(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
                 Case CRaceClass.GridOrder.PointLapAndTime
-                    SetOrderPointLapAndTime(2, lclass_id, lErrorPointNum)
+                    SetOrderPointLapAndTime(CDecoder_Base.RoundCdType.rcFinal, lclass_id, lQFPointNum)
                 Case Else
                     RecordFallback(lClassesTable.Rows(lcr), lGridOrder, "決勝の組み分け設定が未対応")
-                    SetOrderInput(2, lclass_id)
+                    SetOrderInput(CDecoder_Base.RoundCdType.rcFinal, lclass_id)
             End Select
 
             'Final heatの組み分け
@@ -429,7 +428,7 @@ Public Class CGrouping
 
                     lFinalIds.Add(lEntriesTable.Rows(iec)("id"))
                     ' Heat index 0 gives character code 65, letter A. Index 1 gives B, and so on.
-                    lFinalHeats.Add("Main " & (Chr(lHeatCountFinal + 65)).ToString())
+                    lFinalHeats.Add("Main " & Chr(lHeatCountFinal + 65))
                     lFinalNos.Add(lLaneNo)
 
                     lLaneNo += 1
@@ -464,11 +463,11 @@ Public Class CGrouping
         ' Practice and qualifying both read cp_order, and finals read qf_order. Only targets 0 to
         ' 2 have a source column.
         Select Case pTarget
-            Case 0
+            Case CDecoder_Base.RoundCdType.rcCP
                 lBeforeRound = "cp_order"
-            Case 1
+            Case CDecoder_Base.RoundCdType.rcQF
                 lBeforeRound = "cp_order"
-            Case 2
+            Case CDecoder_Base.RoundCdType.rcFinal
                 lBeforeRound = "qf_order"
         End Select
 
@@ -601,7 +600,7 @@ Public Class CGrouping
     '組み分け方式の設定
     Public Sub SetOrderType(pTarget As Integer, pOrderType As CRaceClass.GridOrder)
         ' Only stores the setting. No grouping runs until a Grouping method is called.
-        FormMain.mEvent.UpdateClassGridOrder(CType(pTarget, CDecoder_Base.RoundCdType), CInt(pOrderType))
+        FormMain.mEvent.UpdateClassGridOrder(CType(pTarget, CDecoder_Base.RoundCdType), pOrderType)
     End Sub
 
 End Class

@@ -46,8 +46,8 @@ Public Class CResult
 
         With _dataTableResult
 
-            ' Round code 2 shows positions within each heat instead of overall places.
-            If pRoundCD = 2 Then
+            ' Finals show positions within each heat instead of overall places.
+            If pRoundCD = CDecoder_Base.RoundCdType.rcFinal Then
 
 #Region " PreRoundでheatを算出 "
                 Dim _heatCount As Integer = 0

@@ -322,27 +322,26 @@ Public Class CSchedule
   Public Function SimpleLines() As List(Of String)
     Recalc()
     Dim result As New List(Of String)
-    Dim lastClass As String = ""
+    Dim lastRound As String = ""
     For Each row In Rows
       ' A blank line separates days, and the reset ensures the first round of the new day is
       ' printed.
       If row.DayStart AndAlso result.Count > 0 Then
         result.Add("")
-        lastClass = ""
+        lastRound = ""
       End If
       ' This relies on the two-space separators added in AddRoundRows, e.g. "CP 1  Class  Heat
       ' A" gives 3 parts. Any name that does not split into 3 parts gets its own line.
       Dim parts = row.DispName.Split(New String() {"  "}, StringSplitOptions.None)
       If row.RowType = RowTypeHeat AndAlso parts.Length = 3 AndAlso row.RoundCd <> CDecoder_Base.RoundCdType.rcFinal Then
-        ' Despite its name, lastClass holds the round name, so consecutive heats of one round
-        ' print only the first heat's start time.
-        If parts(0) <> lastClass Then
+        ' Consecutive heats of one round print only the first heat's start time.
+        If parts(0) <> lastRound Then
           result.Add(FormatTimeMin(row.StartMin) & " - " & parts(0))
-          lastClass = parts(0)
+          lastRound = parts(0)
         End If
       Else
         result.Add(FormatTimeMin(row.StartMin) & " - " & row.DispName)
-        lastClass = ""
+        lastRound = ""
       End If
     Next
     Return result

@@ -102,8 +102,8 @@ Public Class CDecoderICTag
                     Dim tmpPassingData As New PassingDataMylaps With
                         {
                             .ReciveDateTime = Now,
-                            .DecoderID = CInt("000"),
-                            .RecordSeqNum = CUInt("0"),
+                            .DecoderID = 0,
+                            .RecordSeqNum = 0UI,
                             .TransponderNumber = BitConverter.ToString(ID),
                             .NumberOfHit = 100,
                             .SignalStrength = 100

@@ -102,7 +102,7 @@ Public Class CDecoderMylapsLAN
             End Using
         Catch e As SocketException
             _DecoderConnected = False
-            If (e.ErrorCode = "11001") Then
+            If (e.ErrorCode = SocketError.HostNotFound) Then
                 MsgBox("Cannot connect to decoder")
             Else
                 MsgBox(e.Message)

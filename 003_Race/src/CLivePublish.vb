@@ -836,13 +836,13 @@ Public Class CLivePublish
         Dim lRaceType As String
         Select Case lGridOrder
             Case CRaceClass.GridOrder.PointGLap
-                lResult.SelectResultPointGCup(_event.EventID, pClassId, 1, lRoundValid)
+                lResult.SelectResultPointGCup(_event.EventID, pClassId, CDecoder_Base.RoundCdType.rcQF, lRoundValid)
                 lRaceType = "GLap"
             Case CRaceClass.GridOrder.PointBestLap
-                lResult.SelectResultPointBL(_event.EventID, pClassId, 1, lRoundValid)
+                lResult.SelectResultPointBL(_event.EventID, pClassId, CDecoder_Base.RoundCdType.rcQF, lRoundValid)
                 lRaceType = "BestLap"
             Case Else
-                lResult.SelectResultPointLapAndTime(_event.EventID, pClassId, 1, lRoundValid)
+                lResult.SelectResultPointLapAndTime(_event.EventID, pClassId, CDecoder_Base.RoundCdType.rcQF, lRoundValid)
                 lRaceType = "LapAndTime"
         End Select
         Dim lData As DataTable = lResult.DataTableResultTotalPoint

@@ -31,23 +31,22 @@ Public Class CLiveRace
     SendResultFile(pEventID, eventDir, "0", "heatArr_CP.json")
     SendResultFile(pEventID, eventDir, "0", "heatArr_QF.json")
     SendResultFile(pEventID, eventDir, "0", "heatArr_Final.json")
-    ' ヒートディレクトリ一覧
+    ' クラスディレクトリ一覧
     If Not Directory.Exists(eventDir) Then
       MsgBox("Upload False", vbOKOnly)
       Return False
     End If
-    Dim heatDirs As String() = Directory.GetDirectories(eventDir, "*", SearchOption.AllDirectories)
-    For heatDirCnt = 0 To heatDirs.Count - 1 Step 1
-      Dim dirName As String() = heatDirs(heatDirCnt).Split("\"c)
-      ' The heat name is the last path segment, i.e. the folder's own name.
-      Dim heatName As String = dirName(dirName.Count - 1)
+    Dim classDirs As String() = Directory.GetDirectories(eventDir, "*", SearchOption.AllDirectories)
+    For classDirCnt = 0 To classDirs.Count - 1 Step 1
+      Dim dirName As String() = classDirs(classDirCnt).Split("\"c)
+      ' The class code is the last path segment, i.e. the folder's own name.
+      Dim classCD As String = dirName(dirName.Count - 1)
       ' 送るファイル一覧
-      Dim sendFiles As String() = Directory.GetFiles(heatDirs(heatDirCnt), "*", SearchOption.TopDirectoryOnly)
+      Dim sendFiles As String() = Directory.GetFiles(classDirs(classDirCnt), "*", SearchOption.TopDirectoryOnly)
       For sendFileCnt = 0 To sendFiles.Count - 1 Step 1
         If GetCsvFileToStr(sendFiles(sendFileCnt), result) Then
-          ' The folder name fills the class code parameter and the file name fills the heat name
-          ' parameter, so the argument order carries the meaning here.
-          If SendResult(sid, pEventID, heatName, Path.GetFileName(sendFiles(sendFileCnt)), result) Then
+          ' The file name fills the heat name parameter.
+          If SendResult(sid, pEventID, classCD, Path.GetFileName(sendFiles(sendFileCnt)), result) Then
             Continue For
           Else
             MsgBox("Upload False", vbOKOnly)
@@ -70,8 +69,7 @@ Public Class CLiveRace
   Public Function GetCsvFileToStr(pFileName As String, ByRef pString As String) As Boolean
     If File.Exists(pFileName) = True Then
       Dim sReader As New StreamReader(pFileName, System.Text.Encoding.GetEncoding("utf-8"))
-      Dim str As String = sReader.ReadToEnd()
-      pString = str
+      pString = sReader.ReadToEnd()
       sReader.Close()
       If pString.Length > 0 Then
         Return True

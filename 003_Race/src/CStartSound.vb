@@ -41,11 +41,11 @@ Public Class CStartSound
             ' Counts entries before the first dequeue and refreshes after each call. The Finally
             ' resets it to zero even on failure.
             PlayLeftCount = SoundQ.Count
-            Dim StringX As String = Nothing
-            Do While SoundQ.TryDequeue(StringX)
+            Dim lCarNo As String = Nothing
+            Do While SoundQ.TryDequeue(lCarNo)
                 Try
                     ' A failing call is logged and the loop moves on to the next vehicle.
-                    PlayStartCall(StringX)
+                    PlayStartCall(lCarNo)
                 Catch ex As Exception
                     PostSoundLog("CStartSound.PlayStartCall", ex.Message)
                 End Try

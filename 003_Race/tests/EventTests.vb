@@ -5,7 +5,7 @@ Imports Race
 Public Class EventTests
     Private ReadOnly mMain As FormMain = StartRace()
 
-    ''' <summary>FormEvent.5 ButtonEventAdd: a new CEvent takes GetNewEventId, then becomes mEvent and is written.</summary>
+    ''' <summary>FormEvent ButtonEventAdd: a new CEvent takes GetNewEventId, then becomes mEvent and is written.</summary>
     Private Function AddEvent(pName As String) As CEvent
         Dim vEvent As New CEvent
         vEvent.EventName = pName
@@ -15,7 +15,7 @@ Public Class EventTests
         Return vEvent
     End Function
 
-    ''' <summary>FormEvent.4 ButtonClassAdd: appended to ClassList, ID one above GetMaxClassID, written, then FindByID.</summary>
+    ''' <summary>FormEvent ButtonClassAdd: appended to ClassList, ID one above GetMaxClassID, written, then FindByID.</summary>
     Private Function AddClass(pName As String) As CRaceClass
         Dim vClass As New CRaceClass
         vClass.EventId = mMain.mEvent.EventID
@@ -147,7 +147,7 @@ Public Class EventTests
         InsertEntry(1, 1, "101", "Ann")
         InsertEntry(1, 2, "201", "Bob")
 
-        ' FormEvent.2: FindByID of the chosen event, Copy, then Write on OK.
+        ' FormEvent ButtonEventSelect: FindByID of the chosen event, Copy, then Write on OK.
         mMain.mEvent.FindByID(1)
         mMain.mEvent.Copy()
         Assert.Equal(2, mMain.mEvent.EventID)

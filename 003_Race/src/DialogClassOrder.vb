@@ -32,17 +32,17 @@ Public Class DialogClassOrder
 
     Public Function GetOrderedClassIds() As List(Of Integer)
         ' Sorts a copy, so ClassCardList keeps its insertion order.
-        Dim LBackCase As List(Of UserControlClassOrder) = New List(Of UserControlClassOrder)(ClassCardList)
+        Dim LSortedCards As List(Of UserControlClassOrder) = New List(Of UserControlClassOrder)(ClassCardList)
 
-        LBackCase.Sort(Function(a, b) a.Order.CompareTo(b.Order)) '走行順にソートする
+        LSortedCards.Sort(Function(a, b) a.Order.CompareTo(b.Order)) '走行順にソートする
 
-        Dim LList As New List(Of Integer)()
+        Dim LClassIds As New List(Of Integer)()
 
-        For i As Integer = 0 To LBackCase.Count - 1
-            LList.Add(LBackCase(i).ID)
+        For i As Integer = 0 To LSortedCards.Count - 1
+            LClassIds.Add(LSortedCards(i).ID)
         Next
 
-        Return LList
+        Return LClassIds
 
     End Function
 
@@ -70,9 +70,9 @@ Public Class DialogClassOrder
         ' Renumbering happens at the top scroll position, then the user's position is restored.
         Panel1.AutoScrollPosition = New Point(0, 0)
 
-        Dim LBackCase As List(Of UserControlClassOrder) = New List(Of UserControlClassOrder)(ClassCardList)
+        Dim LSortedCards As List(Of UserControlClassOrder) = New List(Of UserControlClassOrder)(ClassCardList)
 
-        LBackCase.Sort(Function(a, b)
+        LSortedCards.Sort(Function(a, b)
                            If a.Order <> b.Order Then
                                Return a.Order.CompareTo(b.Order)
                            ElseIf a.MovedFlg <> b.MovedFlg Then
@@ -86,9 +86,9 @@ Public Class DialogClassOrder
                        End Function) '走行順にソートする
 
         '移動フラグをクリアする、UserControlClassOrderの順序を並び替える
-        For i As Integer = 0 To LBackCase.Count - 1
-            LBackCase(i).Order = i + 1
-            LBackCase(i).MovedFlg = False
+        For i As Integer = 0 To LSortedCards.Count - 1
+            LSortedCards(i).Order = i + 1
+            LSortedCards(i).MovedFlg = False
         Next
 
         ' AutoScrollPosition reads back as negative offsets but is set with positive ones, so the

@@ -62,9 +62,9 @@ Partial Public Class FormEvent
         Dim mStartX As Integer = mLeft
         ' The page has two columns, each 350 units wide and 54 body-font lines tall. Column n
         ' starts at mStartX + n * 350.
-        Const PageWidth As Integer = 350
-        Const PageHeight As Integer = 54
-        Const PageColumn As Integer = 2
+        Const ColumnPitch As Integer = 350
+        Const LinesPerColumn As Integer = 54
+        Const ColumnsPerPage As Integer = 2
 
         Dim mTable As New DataTable
         Dim mRunSequence As List(Of CRunSeqItem) = FormMain.mEvent.GetRunSequence(CDecoder_Base.RoundCdType.rcFinal)
@@ -79,10 +79,10 @@ Partial Public Class FormEvent
 
                 ' This covers a column that is already full before the fit check. When both
                 ' columns are used, the page ends and this heat is kept for the next page.
-                If DriverListLineNo > PageHeight - 1 Then
+                If DriverListLineNo > LinesPerColumn - 1 Then
                     DriverListLineNo = 0
                     DriverListColNo += 1
-                    If DriverListColNo > PageColumn - 1 Then
+                    If DriverListColNo > ColumnsPerPage - 1 Then
                         DriverListColNo = 0
                         ' HasMorePages makes the print engine call this handler again. The loop
                         ' will restart at this same heat.
@@ -92,10 +92,10 @@ Partial Public Class FormEvent
                     End If
                 End If
 
-                If DriverListLineNo + mTable.Rows.Count + 2 > PageHeight Then
+                If DriverListLineNo + mTable.Rows.Count + 2 > LinesPerColumn Then
                     DriverListLineNo = 0
                     DriverListColNo += 1
-                    If DriverListColNo > PageColumn - 1 Then
+                    If DriverListColNo > ColumnsPerPage - 1 Then
                         DriverListColNo = 0
                         DriverListJ = i
                         DriverListK = 0
@@ -106,16 +106,16 @@ Partial Public Class FormEvent
 
                 ' The heading is raised 8 units above the body-line grid so it sits a little above
                 ' the first driver row.
-                e.Graphics.DrawString(mRunSequence(i).ClassName & "   " & mRunSequence(i).HeatName, PrtFontHeader2, Brushes.Black, mStartX + DriverListColNo * PageWidth, mStartY + DriverListLineNo * PrtFontBody.Height - 8)
+                e.Graphics.DrawString(mRunSequence(i).ClassName & "   " & mRunSequence(i).HeatName, PrtFontHeader2, Brushes.Black, mStartX + DriverListColNo * ColumnPitch, mStartY + DriverListLineNo * PrtFontBody.Height - 8)
                 DriverListLineNo += 1
                 DriverListRaceNum += 1
 
                 For j As Integer = DriverListK To mTable.Rows.Count - 1
                     ' Within a column, the car number is at +20, the driver name at +40 and the
                     ' transponder number at +210.
-                    e.Graphics.DrawString(mTable.Rows(j)("final_car_no").ToString, PrtFontBody, Brushes.Black, mStartX + 20 + DriverListColNo * PageWidth, mStartY + DriverListLineNo * PrtFontBody.Height)
-                    e.Graphics.DrawString(mTable.Rows(j)("driver_name").ToString, PrtFontBody, Brushes.Black, mStartX + 40 + DriverListColNo * PageWidth, mStartY + DriverListLineNo * PrtFontBody.Height)
-                    e.Graphics.DrawString(mTable.Rows(j)("tp_no").ToString, PrtFontBody, Brushes.Black, mStartX + 210 + DriverListColNo * PageWidth, mStartY + DriverListLineNo * PrtFontBody.Height)
+                    e.Graphics.DrawString(mTable.Rows(j)("final_car_no").ToString, PrtFontBody, Brushes.Black, mStartX + 20 + DriverListColNo * ColumnPitch, mStartY + DriverListLineNo * PrtFontBody.Height)
+                    e.Graphics.DrawString(mTable.Rows(j)("driver_name").ToString, PrtFontBody, Brushes.Black, mStartX + 40 + DriverListColNo * ColumnPitch, mStartY + DriverListLineNo * PrtFontBody.Height)
+                    e.Graphics.DrawString(mTable.Rows(j)("tp_no").ToString, PrtFontBody, Brushes.Black, mStartX + 210 + DriverListColNo * ColumnPitch, mStartY + DriverListLineNo * PrtFontBody.Height)
                     DriverListLineNo += 1
                 Next
                 ' The next heat always starts at its first row. This matches the page-break path,
@@ -134,14 +134,13 @@ Partial Public Class FormEvent
 
         If DialogGroupingOrder.ShowDialog = DialogResult.OK Then
 
-            ' The first argument of SetOrderType selects the round: 0 is CP, 1 is QF and 2 is
-            ' Final. Combo index 0 means input order and 1 means random order. Any other index
-            ' leaves the setting unchanged.
+            ' Combo index 0 means input order and 1 means random order. Any other index leaves the
+            ' setting unchanged.
             Select Case DialogGroupingOrder.ComboBoxOrder.SelectedIndex
                 Case 0
-                    FormMain.mGrouping.SetOrderType(0, CRaceClass.GridOrder.Input)
+                    FormMain.mGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcCP, CRaceClass.GridOrder.Input)
                 Case 1
-                    FormMain.mGrouping.SetOrderType(0, CRaceClass.GridOrder.Random)
+                    FormMain.mGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcCP, CRaceClass.GridOrder.Random)
             End Select
 
             Cursor.Current = Cursors.WaitCursor
@@ -165,9 +164,9 @@ Partial Public Class FormEvent
             If DialogGroupingOrder.ShowDialog = DialogResult.OK Then
                 Select Case DialogGroupingOrder.ComboBoxOrder.SelectedIndex
                     Case 0
-                        FormMain.mGrouping.SetOrderType(1, CRaceClass.GridOrder.Input)
+                        FormMain.mGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcQF, CRaceClass.GridOrder.Input)
                     Case 1
-                        FormMain.mGrouping.SetOrderType(1, CRaceClass.GridOrder.Random)
+                        FormMain.mGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcQF, CRaceClass.GridOrder.Random)
                 End Select
             Else
                 Return
@@ -194,9 +193,9 @@ Partial Public Class FormEvent
 
                 Select Case DialogGroupingOrder.ComboBoxOrder.SelectedIndex
                     Case 0
-                        FormMain.mGrouping.SetOrderType(2, CRaceClass.GridOrder.Input)
+                        FormMain.mGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcFinal, CRaceClass.GridOrder.Input)
                     Case 1
-                        FormMain.mGrouping.SetOrderType(2, CRaceClass.GridOrder.Random)
+                        FormMain.mGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcFinal, CRaceClass.GridOrder.Random)
                 End Select
             Else
                 Return
@@ -316,7 +315,7 @@ Partial Public Class FormEvent
         ' After a class is deleted the combo can still hold its old index, or none.
         If ComboBoxClass.SelectedIndex < 0 OrElse ComboBoxClass.SelectedIndex >= FormMain.mEvent.ClassList.Count Then Return
         Dim mCBClassID As Integer = FormMain.mEvent.ClassList(ComboBoxClass.SelectedIndex).ID
-        Dim mRaceClass As CRaceClass = New CRaceClass
+        Dim mRaceClass As CRaceClass
         With FormMain.mEvent
             For i As Integer = 0 To .ClassList.Count - 1
                 mRaceClass = .ClassList(i)

@@ -130,9 +130,8 @@ Partial Public Class FormEvent
     Private Sub PrintDocumentDriver_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocumentDriver.PrintPage
         DialogCopies.SetPageUnits(e.Graphics)
 
-        ' ClassesPerColumn is used as the number of columns per page. ColumnPitch is the distance
-        ' between the columns in page units.
-        Const ClassesPerColumn As Integer = 2
+        ' ColumnPitch is the distance between the columns in page units.
+        Const ColumnsPerPage As Integer = 2
         Const LinesPerColumn As Integer = 54
         Const ColumnPitch As Integer = 350
         Const FirstDriverColPos As Integer = 20
@@ -158,11 +157,7 @@ Partial Public Class FormEvent
 
         Dim TableTopMargin As Integer = TmpInt + 20
         Dim TableLeftMargin As Integer = CInt(XLeft)
-        Dim ColPitch As Integer = ColumnPitch
-        Dim LineLimit As Integer = LinesPerColumn
-        Dim ColLimit As Integer = ClassesPerColumn
 
-        Dim dt As New DataTable
         Dim dtd As New DataTable
         Dim dtc As DataTable = FormMain.mEvent.GetClassesTable()
         For k1 As Integer = DriverListI To dtc.Rows.Count - 1
@@ -170,10 +165,10 @@ Partial Public Class FormEvent
             FormMain.mEvent.FillEntriesByNameOrder(dtd, CInt(dtc.Rows(k1)("id")))
 
             ' A class header with no room for a driver under it starts the next column or page.
-            If DriverListLineNo >= LineLimit Then
+            If DriverListLineNo >= LinesPerColumn Then
                 DriverListLineNo = 0
                 DriverListColNo += 1
-                If DriverListColNo > ColLimit - 1 Then
+                If DriverListColNo > ColumnsPerPage - 1 Then
                     DriverListColNo = 0
                     DriverListI = k1
                     e.HasMorePages = True
@@ -182,14 +177,14 @@ Partial Public Class FormEvent
             End If
             ' Drawn 8 units above the body line so the larger header font lines up with the rows.
             ' The number in brackets is the count of entries in the class.
-            e.Graphics.DrawString("Class " & DriverListRaceNum.ToString & "   " & dtc.Rows(k1)("class_name").ToString & "  (" & dtd.Rows.Count.ToString & ")", PrtFontHeader2, Brushes.Black, TableLeftMargin + DriverListColNo * ColPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height) - 8)
+            e.Graphics.DrawString("Class " & DriverListRaceNum.ToString & "   " & dtc.Rows(k1)("class_name").ToString & "  (" & dtd.Rows.Count.ToString & ")", PrtFontHeader2, Brushes.Black, TableLeftMargin + DriverListColNo * ColumnPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height) - 8)
             DriverListLineNo += 1
             DriverListRaceNum += 1
             For k2 As Integer = DriverListK To dtd.Rows.Count - 1
-                If DriverListLineNo > LineLimit Then
+                If DriverListLineNo > LinesPerColumn Then
                     DriverListLineNo = 0
                     DriverListColNo += 1
-                    If DriverListColNo > ColLimit - 1 Then
+                    If DriverListColNo > ColumnsPerPage - 1 Then
                         DriverListColNo = 0
                         ' Saves the class and the driver row to resume from. The next page draws
                         ' this class's header again and continues at row k2.
@@ -204,8 +199,8 @@ Partial Public Class FormEvent
                     End If
                 End If
 
-                e.Graphics.DrawString(dtd.Rows(k2)("driver_name").ToString, PrtFontBody, Brushes.Black, TableLeftMargin + FirstDriverColPos + DriverListColNo * ColPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
-                e.Graphics.DrawString(dtd.Rows(k2)("tp_no").ToString, PrtFontBody, Brushes.Black, TableLeftMargin + FirstIDColPos + DriverListColNo * ColPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
+                e.Graphics.DrawString(dtd.Rows(k2)("driver_name").ToString, PrtFontBody, Brushes.Black, TableLeftMargin + FirstDriverColPos + DriverListColNo * ColumnPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
+                e.Graphics.DrawString(dtd.Rows(k2)("tp_no").ToString, PrtFontBody, Brushes.Black, TableLeftMargin + FirstIDColPos + DriverListColNo * ColumnPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
                 DriverListLineNo += 1
             Next
             DriverListLineNo += 1
@@ -246,7 +241,7 @@ Partial Public Class FormEvent
     Private Sub PrintDocumentCPGrouping_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocumentCPGrouping.PrintPage
         DialogCopies.SetPageUnits(e.Graphics)
 
-        Const ClassesPerColumn As Integer = 2
+        Const ColumnsPerPage As Integer = 2
         Const LinesPerColumn As Integer = 54
         Const ColumnPitch As Integer = 350
         Const FirstDriverColPos As Integer = 20
@@ -270,9 +265,6 @@ Partial Public Class FormEvent
 
         Dim TableTopMargin As Integer = TmpInt + 20
         Dim TableLeftMargin As Integer = CInt(XLeft)
-        Dim ColPitch As Integer = ColumnPitch
-        Dim LineLimit As Integer = LinesPerColumn
-        Dim ColLimit As Integer = ClassesPerColumn
 
         Dim dtg As New DataTable
         Dim dt As New DataTable
@@ -287,7 +279,7 @@ Partial Public Class FormEvent
                 If DriverListLineNo > LinesPerColumn - 1 Then
                     DriverListLineNo = 0
                     DriverListColNo += 1
-                    If DriverListColNo > ClassesPerColumn - 1 Then
+                    If DriverListColNo > ColumnsPerPage - 1 Then
                         DriverListColNo = 0
                         DriverListI = k1
                         DriverListJ = k2
@@ -300,7 +292,7 @@ Partial Public Class FormEvent
                 If DriverListLineNo + dt.Rows.Count + 2 > LinesPerColumn Then
                     DriverListLineNo = 0
                     DriverListColNo += 1
-                    If DriverListColNo > ClassesPerColumn - 1 Then
+                    If DriverListColNo > ColumnsPerPage - 1 Then
                         DriverListColNo = 0
                         DriverListI = k1
                         DriverListJ = k2
@@ -313,20 +305,20 @@ Partial Public Class FormEvent
                     End If
                 End If
 
-                e.Graphics.DrawString("Race " & DriverListRaceNum.ToString & "   " & dtc.Rows(k1)("class_name").ToString & "   " & dtg.Rows(k2)("cp_heat").ToString, PrtFontHeader2, Brushes.Black, TableLeftMargin + DriverListColNo * ColPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height) - 8)
+                e.Graphics.DrawString("Race " & DriverListRaceNum.ToString & "   " & dtc.Rows(k1)("class_name").ToString & "   " & dtg.Rows(k2)("cp_heat").ToString, PrtFontHeader2, Brushes.Black, TableLeftMargin + DriverListColNo * ColumnPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height) - 8)
                 DriverListLineNo += 1
                 DriverListRaceNum += 1
                 For k3 As Integer = DriverListK To dt.Rows.Count - 1
 
                     e.Graphics.DrawString(dt.Rows(k3)("cp_car_no").ToString, PrtFontBody, Brushes.Black,
-                                          TableLeftMargin + FirstDriverColPos + DriverListColNo * ColPitch,
+                                          TableLeftMargin + FirstDriverColPos + DriverListColNo * ColumnPitch,
                                           TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
 
                     e.Graphics.DrawString(dt.Rows(k3)("driver_name").ToString, PrtFontBody, Brushes.Black,
-                                          TableLeftMargin + FirstDriverColPos + 20 + DriverListColNo * ColPitch,
+                                          TableLeftMargin + FirstDriverColPos + 20 + DriverListColNo * ColumnPitch,
                                           TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
 
-                    e.Graphics.DrawString(dt.Rows(k3)("tp_no").ToString, PrtFontBody, Brushes.Black, TableLeftMargin + FirstIDColPos + DriverListColNo * ColPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
+                    e.Graphics.DrawString(dt.Rows(k3)("tp_no").ToString, PrtFontBody, Brushes.Black, TableLeftMargin + FirstIDColPos + DriverListColNo * ColumnPitch, TableTopMargin + (DriverListLineNo * PrtFontBody.Height))
 
                     DriverListLineNo += 1
                 Next
@@ -581,7 +573,7 @@ Partial Public Class FormEvent
     Private Sub PrintDocumentQFGrouping_PrintPage(sender As Object, e As Printing.PrintPageEventArgs) Handles PrintDocumentQFGrouping.PrintPage
         DialogCopies.SetPageUnits(e.Graphics)
 
-        Const ClassesPerColumn As Integer = 2
+        Const ColumnsPerPage As Integer = 2
         Const LinesPerColumn As Integer = 54
         Const ColumnPitch As Integer = 350
         Const FirstDriverColPos As Integer = 20
@@ -617,7 +609,7 @@ Partial Public Class FormEvent
                 If DriverListLineNo > LinesPerColumn - 1 Then
                     DriverListLineNo = 0
                     DriverListColNo += 1
-                    If DriverListColNo > ClassesPerColumn - 1 Then
+                    If DriverListColNo > ColumnsPerPage - 1 Then
                         DriverListColNo = 0
                         DriverListI = k1
                         DriverListJ = k2
@@ -632,7 +624,7 @@ Partial Public Class FormEvent
                 If DriverListLineNo + dt.Rows.Count + 2 > LinesPerColumn Then
                     DriverListLineNo = 0
                     DriverListColNo += 1
-                    If DriverListColNo > ClassesPerColumn - 1 Then
+                    If DriverListColNo > ColumnsPerPage - 1 Then
                         DriverListColNo = 0
                         DriverListI = k1
                         DriverListJ = k2

@@ -196,9 +196,7 @@ Partial Public Class FormEvent
     ''' </summary>
     Private Sub ButtonHeatEditFinal_Click(sender As System.Object, e As System.EventArgs) Handles ButtonHeatEditFinal.Click
 
-        Dim evt As CEvent = FormMain.mEvent
-
-        FormHeatEdit.EventID = evt.EventID
+        FormHeatEdit.EventID = FormMain.mEvent.EventID
         FormHeatEdit.ClassID = GetSelectedClassID(ComboBoxFinalClass)
         FormHeatEdit.RoundType = CDecoder_Base.RoundCdType.rcFinal
 
@@ -212,9 +210,7 @@ Partial Public Class FormEvent
 
     Private Sub ButtonHeatEditQF_Click(sender As Object, e As EventArgs) Handles ButtonHeatEditQF.Click
 
-        Dim evt As CEvent = FormMain.mEvent
-
-        FormHeatEdit.EventID = evt.EventID
+        FormHeatEdit.EventID = FormMain.mEvent.EventID
         FormHeatEdit.ClassID = GetSelectedClassID(ComboBoxQFClass)
         FormHeatEdit.RoundType = CDecoder_Base.RoundCdType.rcQF
 
@@ -265,9 +261,7 @@ Partial Public Class FormEvent
 
     Private Sub ButtonHeatEditCP_Click(sender As System.Object, e As System.EventArgs) Handles ButtonHeatEditCP.Click
 
-        Dim evt As CEvent = FormMain.mEvent
-
-        FormHeatEdit.EventID = evt.EventID
+        FormHeatEdit.EventID = FormMain.mEvent.EventID
         FormHeatEdit.ClassID = GetSelectedClassID(ComboBoxCPClass)
         FormHeatEdit.RoundType = CDecoder_Base.RoundCdType.rcCP
 

@@ -111,7 +111,7 @@ Public Class FormHeatEdit
             heat = CInt(pHeat.Substring(4))
         End If
         If pHeat.Substring(0, 4) = "Main" Then
-            heat = CInt(Asc(pHeat.Substring(5, 1))) - Asc("A"c) + 1
+            heat = Asc(pHeat.Substring(5, 1)) - Asc("A"c) + 1
         End If
         drv.ID = pId
         drv.Heat = heat
@@ -260,12 +260,12 @@ Public Class FormHeatEdit
     ''' a heat with cars 1, 2 and 3 turns 3 into 4 and the old 2 into 3.
     ''' </summary>
     Private Sub OffsetDrivers(ByVal pHeat As Integer, ByVal pCarNo As Integer)
-        Dim pDriverIndex As Integer = 0
+        Dim DriverIndex As Integer = 0
 
         For i As Integer = carNoMax To pCarNo + 1 Step -1
-            pDriverIndex = findDriverIndex(pHeat, i)
-            If pDriverIndex > -1 Then
-                DriverList(pDriverIndex).CarNo += 1
+            DriverIndex = findDriverIndex(pHeat, i)
+            If DriverIndex > -1 Then
+                DriverList(DriverIndex).CarNo += 1
             End If
         Next
         For i As Integer = 0 To DriverList.Count - 1

@@ -102,14 +102,14 @@ Public Class FormSchedule
     Private Function GenerateSchedule() As Boolean
         ' Without a lap-mode class, every heat is generated with this default of 10 minutes and no
         ' prompt is shown.
-        Dim OnePointMin As Integer = 10
+        Dim LapModeMin As Integer = 10
         If HasLapModeClass() Then
             Dim ValueString As String = InputBox("周回モードのクラスがあります。1ヒートの目安時間(分)を入力してください。", "タイムスケジュール", "10")
             ' InputBox returns "" on Cancel and also on empty input. Both abort without touching
             ' the schedule.
             If ValueString = "" Then Return False
 
-            If Integer.TryParse(ValueString, OnePointMin) = False OrElse OnePointMin <= 0 Then
+            If Integer.TryParse(ValueString, LapModeMin) = False OrElse LapModeMin <= 0 Then
                 MsgBox("目安時間は正の整数(分)で入力してください。")
                 Return False
             End If
@@ -117,7 +117,7 @@ Public Class FormSchedule
 
         With Schedule
             .InterchangeMin = NumericUpDownInterchange.Value
-            .Generate(OnePointMin)
+            .Generate(LapModeMin)
         End With
         Dirty = True
         Return True

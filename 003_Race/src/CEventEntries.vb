@@ -33,10 +33,10 @@ Partial Public Class CEvent
     End Sub
     ''' <summary>
     ''' The class's heat names of the round (column cp_heat, qf_heat or final_heat) in heat order,
-    ''' "Heat 1" to "Heat 10", "Main A" to "Main C"; pFlag True gives them from the last.
+    ''' "Heat 1" to "Heat 10", "Main A" to "Main C"; pDescending True gives them from the last.
     ''' </summary>
-    Public Sub FillHeatNames(pTable As DataTable, pClassId As Integer, pRound As CDecoder_Base.RoundCdType, pFlag As Boolean)
-        FormMain.mDecoder.mDB_UI_ReadOnly.FillHeatNames(pTable, EventID, pClassId, pRound, pFlag)
+    Public Sub FillHeatNames(pTable As DataTable, pClassId As Integer, pRound As CDecoder_Base.RoundCdType, pDescending As Boolean)
+        FormMain.mDecoder.mDB_UI_ReadOnly.FillHeatNames(pTable, EventID, pClassId, pRound, pDescending)
     End Sub
     Public Sub FillEntriesByHeat(pTable As DataTable, pClassId As Integer, pRound As CDecoder_Base.RoundCdType, pHeat As String)
         FormMain.mDecoder.mDB_UI_ReadOnly.FillEntriesByHeat(pTable, EventID, pClassId, pRound, pHeat)
@@ -60,11 +60,11 @@ Partial Public Class CEvent
     ''' <summary>
     ''' The heats of a round in running order: the classes in ClassList order, each class's heats in
     ''' heat order. Finals follow the saved final order (GetFinalOrderLayout read column by column,
-    ''' top to bottom); pFlag True leaves it aside and gives each class's mains from the last to Main A.
+    ''' top to bottom); pFromLast True leaves it aside and gives each class's mains from the last to Main A.
     ''' </summary>
-    Public Function GetRunSequence(pRound As CDecoder_Base.RoundCdType, Optional pFlag As Boolean = False) As List(Of CRunSeqItem)
+    Public Function GetRunSequence(pRound As CDecoder_Base.RoundCdType, Optional pFromLast As Boolean = False) As List(Of CRunSeqItem)
         If pRound <> CDecoder_Base.RoundCdType.rcFinal Then Return ClassHeats(pRound, False)
-        If pFlag Then Return ClassHeats(pRound, True)
+        If pFromLast Then Return ClassHeats(pRound, True)
         Return GetFinalOrderLayout().OrderBy(Function(x) x.Col).ThenBy(Function(x) x.Row).ToList()
     End Function
 

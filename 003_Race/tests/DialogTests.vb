@@ -6,10 +6,6 @@ Imports Race
 
 Public Class DialogTests
 
-    Private Shared Function Forms() As Object
-        Return GetType(FormMain).Assembly.GetType("Race.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
-    End Function
-
     Private Shared Function AddHeatEditDriver(pForm As FormHeatEdit, pId As Integer, pHeat As String, pCarNo As Integer) As UserControlDriver
         GetType(FormHeatEdit).GetMethod("AddDriver", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(pForm, {pId, "Driver " & pId, "10" & pId, pHeat, pCarNo})
         Return pForm.Panel1.Controls.OfType(Of UserControlDriver).First(Function(x) x.ID = pId)

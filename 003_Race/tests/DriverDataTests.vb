@@ -8,7 +8,7 @@ Public Class DriverDataTests
         Return vDriver
     End Function
 
-    Private Shared Function ClassNames(pEventId As Integer, pClassId As Integer) As List(Of String)
+    Private Shared Function DriverNames(pEventId As Integer, pClassId As Integer) As List(Of String)
         Dim vNames As New List(Of String)
         For Each vRow As DataRow In Race.My.MyProject.Forms.FormMain.mDecoder.mDB_UI_ReadOnly.SelectEntries(pEventId, pClassId).Rows
             vNames.Add(vRow("driver_name").ToString)
@@ -43,7 +43,7 @@ Public Class DriverDataTests
         vLoaded.Load(vDriver.ID)
         Assert.Equal("After", vLoaded.DriverName)
         Assert.Equal("Heat 2", vLoaded.CPHeat)
-        Assert.Equal({"Other", "After"}, ClassNames(1, 1))
+        Assert.Equal({"Other", "After"}, DriverNames(1, 1))
     End Sub
 
     <Fact>
@@ -55,7 +55,7 @@ Public Class DriverDataTests
 
         vDriver.Delete()
         Assert.True(New CRaceDriver With {.EventID = 1, .ClassID = 1, .TpNo = "100"}.ChkTpNumUnused())
-        Assert.Equal({"Stays"}, ClassNames(1, 1))
+        Assert.Equal({"Stays"}, DriverNames(1, 1))
     End Sub
 
     <Fact>
@@ -87,7 +87,7 @@ Public Class DriverDataTests
                      {vRows(0)("tp_no"), vRows(0)("driver_name"), vRows(0)("driver_memo"), vRows(0)("driver_team")})
         Assert.Equal({"103", "ハナコ", "", ""},
                      {vRows(1)("tp_no"), vRows(1)("driver_name"), vRows(1)("driver_memo"), vRows(1)("driver_team")})
-        Assert.Equal({"OtherClass"}, ClassNames(1, 2))
+        Assert.Equal({"OtherClass"}, DriverNames(1, 2))
     End Sub
 
     <Fact>

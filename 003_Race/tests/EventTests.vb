@@ -158,22 +158,22 @@ Public Class EventTests
         mMain.mEvent.ClassList(0).ClassName = "Changed"
         mMain.mEvent.ClassList(0).Update()
         Assert.NotEqual(1L, mMain.mEvent.DataTableDriverList.Rows(0)("id"))
-        Dim vOriginal As New CEvent
-        vOriginal.FindByID(2)
-        Assert.Equal({"Copy", "Changed"}, {vOriginal.EventName, vOriginal.ClassList(0).ClassName})
-        vOriginal.FindByID(1)
-        Assert.Equal({"Original", "C2"}, {vOriginal.EventName, vOriginal.ClassList(0).ClassName})
+        Dim vLoaded As New CEvent
+        vLoaded.FindByID(2)
+        Assert.Equal({"Copy", "Changed"}, {vLoaded.EventName, vLoaded.ClassList(0).ClassName})
+        vLoaded.FindByID(1)
+        Assert.Equal({"Original", "C2"}, {vLoaded.EventName, vLoaded.ClassList(0).ClassName})
 
         ' Cancel: the copy is deleted and the original stays whole.
         mMain.mEvent.FindByID(1)
         mMain.mEvent.Copy()
         Assert.Equal(3, mMain.mEvent.EventID)
         mMain.mEvent.Delete()
-        vOriginal.FindByID(3)
-        Assert.Equal(0, vOriginal.EventID)
+        vLoaded.FindByID(3)
+        Assert.Equal(0, vLoaded.EventID)
         Assert.Equal("", DriverNames(3, 1))
-        vOriginal.FindByID(1)
-        Assert.Equal(2, vOriginal.ClassList.Count)
+        vLoaded.FindByID(1)
+        Assert.Equal(2, vLoaded.ClassList.Count)
         Assert.Equal("Ann", DriverNames(1, 1))
         Assert.Equal("Bob", DriverNames(1, 2))
     End Sub

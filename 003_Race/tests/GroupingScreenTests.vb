@@ -17,10 +17,10 @@ Friend Module EventScreen
         pForm.TabControl1.SelectedIndex = pTab
         Dim vCombo As ComboBox = {pForm.ComboBoxCPClass, pForm.ComboBoxQFClass, pForm.ComboBoxFinalClass}(pTab - 3)
         Dim vGrid As DataGridView = {pForm.DataGridViewCPDriver, pForm.DataGridViewQFDriver, pForm.DataGridViewFinalDriver}(pTab - 3)
-        Dim p As String = {"cp", "qf", "final"}(pTab - 3)
+        Dim vPrefix As String = {"cp", "qf", "final"}(pTab - 3)
         vCombo.SelectedIndex = pClassIndex
         Application.DoEvents()
-        Return vGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(p & "_heat").Value.ToString & "/" & r.Cells(p & "_car_no").Value.ToString & "/" &
+        Return vGrid.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(vPrefix & "_heat").Value.ToString & "/" & r.Cells(vPrefix & "_car_no").Value.ToString & "/" &
                                                               r.Cells("driver_name").Value.ToString).ToArray
     End Function
 

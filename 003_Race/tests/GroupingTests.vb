@@ -79,7 +79,7 @@ Public Class GroupingTests
     <Fact>
     Public Sub CPGroupingByEntryOrderSplitsTenDriversIntoHeatsOf3_3_4()
         Dim vEvent As CEvent = NewEvent(10, 5)
-        Grouping.SetOrderType(0, CRaceClass.GridOrder.Input)
+        Grouping.SetOrderType(CDecoder_Base.RoundCdType.rcCP, CRaceClass.GridOrder.Input)
         Grouping.GroupingCP()
 
         Assert.Empty(Grouping.Fallbacks)
@@ -93,7 +93,7 @@ Public Class GroupingTests
     <Fact>
     Public Sub CPGroupingByRandomDrawGivesEachDriverOneOrderFrom1ToN()
         NewEvent(10)
-        Grouping.SetOrderType(0, CRaceClass.GridOrder.Random)
+        Grouping.SetOrderType(CDecoder_Base.RoundCdType.rcCP, CRaceClass.GridOrder.Random)
         Grouping.GroupingCP()
 
         Dim vOrders As String() = Values("SELECT cp_order FROM entries ORDER BY cp_order")
@@ -106,9 +106,9 @@ Public Class GroupingTests
     Public Sub QFGroupingSameOrderAsCPCopiesTheCPHeats()
         NewEvent(10)
         Exec("UPDATE classes SET qf_heat_max_size = 10")
-        Grouping.SetOrderType(0, CRaceClass.GridOrder.Random)
+        Grouping.SetOrderType(CDecoder_Base.RoundCdType.rcCP, CRaceClass.GridOrder.Random)
         Grouping.GroupingCP()
-        Grouping.SetOrderType(1, CRaceClass.GridOrder.Untouched)
+        Grouping.SetOrderType(CDecoder_Base.RoundCdType.rcQF, CRaceClass.GridOrder.Untouched)
         Grouping.GroupingQF()
 
         Assert.Empty(Values("SELECT id FROM entries WHERE qf_order <> cp_order OR qf_heat <> cp_heat OR qf_car_no <> cp_car_no"))
@@ -119,7 +119,7 @@ Public Class GroupingTests
     Public Sub QFGroupingByBestLapRanksFromTheCPRuns()
         Dim vEvent As CEvent = NewEvent(5)
         Exec("UPDATE classes SET qf_heat_max_size = 5")
-        Grouping.SetOrderType(1, CRaceClass.GridOrder.BestLap)
+        Grouping.SetOrderType(CDecoder_Base.RoundCdType.rcQF, CRaceClass.GridOrder.BestLap)
         ' Each driver's best over both CP runs counts; D3 has no result and goes last.
         AddSession(0, 1, 1, 12.5)
         AddSession(0, 2, 1, 11.0)
@@ -136,7 +136,7 @@ Public Class GroupingTests
     <Fact>
     Public Sub FinalGroupingFillsMainAWithItsSizeThenMainBAndC()
         Dim vEvent As CEvent = NewEvent(20, 1)
-        Grouping.SetOrderType(2, CRaceClass.GridOrder.Input)
+        Grouping.SetOrderType(CDecoder_Base.RoundCdType.rcFinal, CRaceClass.GridOrder.Input)
         Grouping.GroupingFinal()
 
         Assert.Equal({"10", "8", "2"}, Values("SELECT COUNT(*) FROM entries WHERE class_id = 1 GROUP BY final_heat ORDER BY final_heat"))
@@ -159,7 +159,7 @@ Public Class GroupingTests
         ' Same Order as CP with no CP round: the QF heats are made, not copied.
         vEvent.CPRaceCount = 0
         Exec("UPDATE classes SET qf_heat_max_size = 2")
-        Grouping.SetOrderType(1, CRaceClass.GridOrder.Untouched)
+        Grouping.SetOrderType(CDecoder_Base.RoundCdType.rcQF, CRaceClass.GridOrder.Untouched)
         Grouping.GroupingQF()
         Assert.Equal(2, Grouping.Fallbacks.Length)
         Assert.Equal({"2", "2"}, Values("SELECT qf_heat_count FROM classes ORDER BY id"))
@@ -209,11 +209,11 @@ Public Class GroupingTests
         AddSession(0, 1, 3, 12.0, 31.0, 49.0)
         Select Case pKind
             Case 0
-                Grouping.SetOrderBestLap(1, 1)
+                Grouping.SetOrderBestLap(CDecoder_Base.RoundCdType.rcQF, 1)
             Case 1
-                Grouping.SetOrderContBestLap(1, 1)
+                Grouping.SetOrderContBestLap(CDecoder_Base.RoundCdType.rcQF, 1)
             Case 2
-                Grouping.SetOrderCont2BestLap(1, 1)
+                Grouping.SetOrderCont2BestLap(CDecoder_Base.RoundCdType.rcQF, 1)
         End Select
 
         Assert.Equal(pExpected, String.Join(",", Values("SELECT driver_name FROM entries ORDER BY qf_order")))

@@ -75,9 +75,6 @@ Public Class LiveUploadTests
         ' An event with no folder fails.
         Assert.False(WithMessages(Function() New Race.CLiveRace().SendRaceResult("0999"), vMessages))
         Assert.Equal({"Upload False"}, vMessages)
-        ' An event with no folder fails.
-        Assert.False(WithMessages(Function() New Race.CLiveRace().SendRaceResult("0999"), vMessages))
-        Assert.Equal({"Upload False"}, vMessages)
     End Sub
 
     <Fact>

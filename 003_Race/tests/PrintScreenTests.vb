@@ -26,11 +26,11 @@ Public Class PrintScreenTests
         vEvent.EventName = mName
         Exec("UPDATE classes SET cp_heat_max_size = @p0, qf_heat_max_size = @p0", pHeatSize)
         Dim vGrouping As CGrouping = Race.My.MyProject.Forms.FormMain.mGrouping
-        vGrouping.SetOrderType(0, CRaceClass.GridOrder.Input)
+        vGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcCP, CRaceClass.GridOrder.Input)
         vGrouping.GroupingCP()
-        vGrouping.SetOrderType(1, CRaceClass.GridOrder.Untouched)
+        vGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcQF, CRaceClass.GridOrder.Untouched)
         vGrouping.GroupingQF()
-        vGrouping.SetOrderType(2, CRaceClass.GridOrder.Input)
+        vGrouping.SetOrderType(CDecoder_Base.RoundCdType.rcFinal, CRaceClass.GridOrder.Input)
         vGrouping.GroupingFinal()
         Return vEvent
     End Function
